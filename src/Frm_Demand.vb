@@ -634,7 +634,7 @@ SelectListError:
 
         With wkRec
             If .EOF = False Then
-                wkStr = DateTimeToWarekiKanji(.Fields("request").Value, WarekiKanjiType.WarekiKanji)
+                wkStr = DateTimeToWarekiKanji(.Fields("request").Value, WarekiKanjiType.YearMonth)
                 ' The slicing expects a two-character era at positions 1–2, a two-digit year at
                 ' 3–4 and a two-digit month at 6–7. For 平成19年04月 it gives 平成, 19 and 04.
                 wkDate = Microsoft.VisualBasic.Left(wkStr, 2)

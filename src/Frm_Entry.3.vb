@@ -77,7 +77,7 @@ Partial Friend Class Frm_Entry
             ' Only a non-blank request value is converted, into era year and month in kanji. A
             ' blank or NULL value leaves the box empty.
             If Not IsDBNull(wkReq) And wkReq <> "" Then
-                Txt_Request.Text = Kokuhoren.Common.DateMethod.DateMethod.DateTimeToWarekiKanji(RS.Fields("request").Value, Kokuhoren.Common.DateMethod.DateMethod.WarekiKanjiType.KANJI_YM)
+                Txt_Request.Text = JalviTor.Common.DateMethod.DateMethod.DateTimeToWarekiKanji(RS.Fields("request").Value, JalviTor.Common.DateMethod.DateMethod.WarekiKanjiType.YearMonth)
             Else
                 Txt_Request.Text = ""
             End If

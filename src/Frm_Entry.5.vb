@@ -433,7 +433,7 @@ lblErr:
             End If
         End If
 
-        loNumber = InStr(Txt_Payment.Text, ",")
+        loNumber = InStr(Txt_Total.Text, ",")
         If Len(Txt_Total.Text) = 10 And loNumber = 0 Then
             KeyAscii = 0
         End If

@@ -141,7 +141,7 @@ Partial Friend Class Frm_Entry
 
                 If IsDBNull(.Fields("birthday").Value) = False Or .Fields("birthday").Value.ToString <> "" Then
 
-                    warekinumberstrings = JalviTor.Common.DateMethod.DateMethod.DateTimeToWarekiNumberString(Trim(.Fields("birthday").Value), JalviTor.Common.DateMethod.DateMethod.WarekiNumberStringType.YYMMDD)
+                    warekinumberstrings = JalviTor.Common.DateMethod.DateMethod.DateTimeToWarekiNumberString(Trim(.Fields("birthday").Value), JalviTor.Common.DateMethod.DateMethod.WarekiNumberStringType.GyyMMdd)
 
                     ' The first character is the era digit. Digits 5, 4, 3 and 2 map to list
                     ' indexes 0 to 3, and any other digit clears the selection.

@@ -1489,7 +1489,7 @@ ErrorHandler:
 		
 		'エラーの種類を記録する。
 		If wkErrKind = 1 Then
-			wkString = Compatibility.VB6.Format(loFileName, "!@@@@@@@@@@@@@@@@@@@@@@") & "/エラー/"
+			wkString = Compatibility.VB6.Format(loFileNM, "!@@@@@@@@@@@@@@@@@@@@@@") & "/エラー/"
 			wkString = wkString & Compatibility.VB6.Format(wkErrItem, "!@@@@@@@@@@@@@@@@@@@@@@@@@@@@@@@") & "/"
 			wkString = wkString & loRec
 		ElseIf wkErrKind = 2 Then 

@@ -372,13 +372,13 @@ lofncSetCombo_ERR:
             wkA1 = Val(Mid(wkVal, wCNT, 1)) * 2
             ' Padding to two characters lets Left and Right split a doubled digit, so 7 doubled is
             ' 14 and adds 1 + 4 = 5.
-            wkA1 = Format(wkA1, "00")
+            wkA1 = Format(Val(wkA1), "00")
             Rtn_Value = Rtn_Value + Left(wkA1, 1) + Right(wkA1, 1)
         Next
 
         For wCNT = 2 To 10 Step 2
             w = Val(Mid(wkVal, wCNT, 1))
-            w = Format(w, "00")
+            w = Format(Val(w), "00")
             Rtn_Value = Rtn_Value + Left(w, 1) + Right(w, 1)
         Next
 
@@ -654,6 +654,8 @@ Com_GetErrMsgInfo_ERR:
 
         For wkLoof = 1 To wkLen
             wkStr = Mid(wkChkStr, wkLoof, 1)
+            '半角（Shift_JISで1バイト）の文字があればFalse
+            If System.Text.Encoding.GetEncoding(932).GetByteCount(wkStr) = 1 Then Exit Function
         Next
         losubChkZenkaku = True
         Exit Function
