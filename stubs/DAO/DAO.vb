@@ -191,6 +191,9 @@ Namespace DAO
         End Function
 
         Friend Shared Function FromStore(ByVal reader As SqliteDataReader, ByVal i As Integer, ByVal kind As String) As Object
+            ' Dates are read as their stored text: the provider's own date parsing knows only ISO dates.
+            If reader.IsDBNull(i) Then Return DBNull.Value
+            If IsDate(kind) OrElse IsDate(reader.GetDataTypeName(i)) Then Return FromStore(reader.GetString(i), "DATETIME")
             Return FromStore(reader.GetValue(i), kind)
         End Function
 
