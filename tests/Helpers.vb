@@ -52,25 +52,31 @@ Friend Module Helpers
     Friend Function WithDialogs(ByVal job As Action, Optional ByVal answers() As String = Nothing, Optional ByVal onForm As Action(Of Form) = Nothing) As List(Of String)
         Dim messages As New List(Of String)
         Dim pending As New Queue(Of String)(If(answers, New String() {}))
+        Dim handling As New HashSet(Of Form)
         Dim timer As New Timer With {.Interval = 200}
         AddHandler timer.Tick,
             Sub()
+                Dim top As Form = Nothing
                 For Each f As Form In Application.OpenForms
-                    If Not f.Modal Then Continue For
-                    Dim text = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                    If text Is Nothing Then
-                        If onForm IsNot Nothing Then onForm(f)
-                        f.Close()
-                        Return
-                    End If
-                    messages.Add(CStr(text.GetValue(f)))
-                    Dim wanted = If(pending.Count > 0, pending.Dequeue(), "OK")
-                    For Each c As Control In f.Controls
-                        If TypeOf c Is Button AndAlso c.Text = wanted Then DirectCast(c, Button).PerformClick() : Return
-                    Next
-                    f.Close()
-                    Return
+                    If f.Modal Then top = f
                 Next
+                If top Is Nothing OrElse handling.Contains(top) Then Return
+                Dim text = top.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                If text Is Nothing Then
+                    handling.Add(top)
+                    ' Run outside the Tick, so that the timer answers the dialogs onForm opens.
+                    top.BeginInvoke(Sub()
+                                        If onForm IsNot Nothing Then onForm(top)
+                                        top.Close()
+                                    End Sub)
+                    Return
+                End If
+                messages.Add(CStr(text.GetValue(top)))
+                Dim wanted = If(pending.Count > 0, pending.Dequeue(), "OK")
+                For Each c As Control In top.Controls
+                    If TypeOf c Is Button AndAlso c.Text = wanted Then DirectCast(c, Button).PerformClick() : Return
+                Next
+                top.Close()
             End Sub
         timer.Start()
         Try
