@@ -58,6 +58,7 @@ Public Class JobTests
     <Fact>
     Public Sub CsvOutputWritesAFileTheFdCheckAccepts()
         Dim menu = MenuWithClaims()
+        IO.Directory.CreateDirectory(floppy)
         Dim form As New Frm_Csv
         WithDialogs(Sub() form.Show())
         form.Txt_Path.Text = "a:"
