@@ -105,14 +105,14 @@ LoadError:
 		With wkRec
 			Do While .EOF = False
 				'診療科は施術（区分４）では空
-				wkTreatment = IIf(wkDetail = "4", "", lofncText(.Fields("treatment").Value))
-				wkStr = String.Join(",", {wkDetail, wkKikanNo, wkTreatment, wkYM, lofncText(.Fields("code").Value), "1", _
-					lofncText(.Fields("recipient").Value), lofncText(.Fields("name").Value), _
+				wkTreatment = IIf(wkDetail = "4", "", .Fields("treatment").Value & "")
+				wkStr = String.Join(",", {wkDetail, wkKikanNo, wkTreatment, wkYM, .Fields("code").Value & "", "1", _
+					.Fields("recipient").Value & "", .Fields("name").Value & "", _
 					IIf(IsDBNull(.Fields("birthday").Value), "", DateTimeToWarekiNumberString(.Fields("birthday").Value, WarekiNumberStringType.GyyMMdd)), _
-					lofncText(.Fields("insurance").Value), lofncText(.Fields("insurance_no").Value), lofncText(.Fields("hospitalization").Value), _
-					lofncText(.Fields("ratio").Value), "", lofncText(.Fields("total").Value), lofncText(.Fields("payment").Value), _
+					.Fields("insurance").Value & "", .Fields("insurance_no").Value & "", .Fields("hospitalization").Value & "", _
+					.Fields("ratio").Value & "", "", .Fields("total").Value & "", .Fields("payment").Value & "", _
 					DateTimeToWarekiNumberString(.Fields("diagnosis").Value, WarekiNumberStringType.YearMonth), _
-					lofncText(.Fields("PublicPay1").Value), lofncText(.Fields("PublicPay2").Value)})
+					.Fields("PublicPay1").Value & "", .Fields("PublicPay2").Value & ""})
 				wkLines.Add(wkStr)
 				.MoveNext()
 			Loop
@@ -131,7 +131,7 @@ LoadError:
 		wkPath = wkPath & wkFileNM
 
 		FileOpen(6, wkPath, OpenMode.Output)
-		PrintLine(6, String.Join(",", {wkHead, wkYM, wkKikanNo, "1", CStr(wkLines.Count), lofncText(wkSet.Fields("name").Value)}))
+		PrintLine(6, String.Join(",", {wkHead, wkYM, wkKikanNo, "1", CStr(wkLines.Count), wkSet.Fields("name").Value & ""}))
 		For Each wkStr In wkLines
 			PrintLine(6, wkStr)
 		Next
@@ -157,9 +157,4 @@ ExecuteError:
 		System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 		MsgBox("予期せぬエラーです。" & vbCrLf & "エラーコード：" & Str(Err.Number) & vbCrLf & Err.Description, MsgBoxStyle.Exclamation, "エラー")
 	End Sub
-
-	Private Function lofncText(ByVal wkValue As Object) As String
-		If IsDBNull(wkValue) Then Return ""
-		Return CStr(wkValue)
-	End Function
 End Class

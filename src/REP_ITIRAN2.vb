@@ -27,24 +27,24 @@ Friend Class REP_ITIRAN2
         With wkRecord
             Do While .EOF = False
                 wkLine = ""
-                wkLine = wkLine & VB6.Format(lofncText(.Fields("氏名").Value), "!@@@@@@@@@@") & " "
+                wkLine = wkLine & VB6.Format(.Fields("氏名").Value & "", "!@@@@@@@@@@") & " "
                 If IsDBNull(.Fields("生年月日").Value) Then
                     wkLine = wkLine & Space(16) & " "
                 Else
                     wkLine = wkLine & DateMethod.DateTimeToWarekiKanji(.Fields("生年月日").Value, DateMethod.WarekiKanjiType.YearMonth) & VB6.Format(.Fields("生年月日").Value, "dd") & "日 "
                 End If
-                wkLine = wkLine & VB6.Format(lofncText(.Fields("市町村").Value), "!@@@@@@") & " "
-                wkLine = wkLine & VB6.Format(lofncText(.Fields("受給NO").Value), "!@@@@@@@@@") & " "
-                wkLine = wkLine & VB6.Format(lofncText(.Fields("保険").Value), "!@@@@") & " "
-                wkLine = wkLine & VB6.Format(lofncText(.Fields("保険番号").Value), "!@@@@@@@@") & " "
-                wkLine = wkLine & VB6.Format(lofncText(.Fields("入外").Value), "!@@@") & " "
-                wkLine = wkLine & VB6.Format(lofncText(.Fields("割合").Value), "!@@@") & " "
+                wkLine = wkLine & VB6.Format(.Fields("市町村").Value & "", "!@@@@@@") & " "
+                wkLine = wkLine & VB6.Format(.Fields("受給NO").Value & "", "!@@@@@@@@@") & " "
+                wkLine = wkLine & VB6.Format(.Fields("保険").Value & "", "!@@@@") & " "
+                wkLine = wkLine & VB6.Format(.Fields("保険番号").Value & "", "!@@@@@@@@") & " "
+                wkLine = wkLine & VB6.Format(.Fields("入外").Value & "", "!@@@") & " "
+                wkLine = wkLine & VB6.Format(.Fields("割合").Value & "", "!@@@") & " "
                 wkLine = wkLine & DateMethod.DateTimeToWarekiKanji(.Fields("実診療年月").Value, DateMethod.WarekiKanjiType.YearMonth) & " "
                 wkLine = wkLine & VB6.Format(VB6.Format(.Fields("合計点数").Value, "#,###,###,###"), "@@@@@@@@@@@@@") & " "
                 wkLine = wkLine & VB6.Format(VB6.Format(.Fields("自己負担額").Value, "#,###,###,###"), "@@@@@@@@@@@@@") & " "
-                wkLine = wkLine & VB6.Format(lofncText(.Fields("診療科").Value), "!@@@@@@") & " "
-                wkLine = wkLine & VB6.Format(lofncText(.Fields("公費1").Value), "!@@@") & " "
-                wkLine = wkLine & lofncText(.Fields("公費2").Value)
+                wkLine = wkLine & VB6.Format(.Fields("診療科").Value & "", "!@@@@@@") & " "
+                wkLine = wkLine & VB6.Format(.Fields("公費1").Value & "", "!@@@") & " "
+                wkLine = wkLine & .Fields("公費2").Value & ""
                 document.AddLine(wkLine, COM_LINES)
                 .MoveNext()
             Loop
@@ -52,9 +52,4 @@ Friend Class REP_ITIRAN2
         End With
         wkRecord = Nothing
     End Sub
-
-    Private Function lofncText(ByVal wkValue As Object) As String
-        If IsDBNull(wkValue) Then Return ""
-        Return CStr(wkValue)
-    End Function
 End Class
