@@ -1,6 +1,6 @@
 -- Medic_ins.mdb: schema and master rows (an SQLite file, read and written through the DAO stand-in).
 CREATE TABLE T_設定 (type INTEGER, kencd TEXT, tencd TEXT, no TEXT, eda TEXT, name TEXT, insurance INTEGER,
-    hospitalization INTEGER, treatment INTEGER, request DATETIME, path TEXT, Ver REAL);
+    hospitalization INTEGER, treatment INTEGER, request DATETIME, path TEXT, Ver DOUBLE);
 CREATE TABLE T_基本 (code TEXT, recipient TEXT, name TEXT, birthday DATETIME, n_insurance INTEGER,
     n_insurance_no TEXT, n_ratio INTEGER, PublicPay1 TEXT, PublicPay2 TEXT);
 CREATE TABLE T_データ (code TEXT, recipient TEXT, diagnosis DATETIME, eda INTEGER, total INTEGER, payment INTEGER,
