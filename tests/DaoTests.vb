@@ -70,8 +70,14 @@ Public Class DaoTests
 
     <Fact>
     Public Sub MissingDatabaseIsAnErrorAndNoFileIsMade()
-        Dim path = IO.Path.Combine(ProgramFolder, "Missing.mdb")
-        Assert.ThrowsAny(Of Exception)(Function() New DAO.DBEngineClass().OpenDatabase(path.Replace("/", "\")))
+        FreshDatabase()
+        lofncDisConnect()
+        Dim path = IO.Path.Combine(ProgramFolder, "Medic_ins.mdb")
+        IO.File.Delete(path)
+        Dim connected = True
+        Dim messages = WithDialogs(Sub() connected = lofncConnectDB())
+        Assert.False(connected)
+        Assert.Contains("予期せぬエラー", messages.Single())
         Assert.False(IO.File.Exists(path))
     End Sub
 End Class
