@@ -105,8 +105,8 @@ Public Class JobTests
                                       String.Format(detail, "100000003", "4")}, log)
         Assert.Contains("ＦＤデータにエラーがあります。", messages(1))
         Assert.DoesNotContain(log, Function(l) l.Contains("100000001"))
-        Assert.Contains(log, Function(l) l.StartsWith(CSV_NAME) AndAlso l.Contains("/エラー/明細の項目数が不足です"))
-        Assert.Contains(log, Function(l) l.StartsWith(CSV_NAME) AndAlso l.Contains("/エラー/割合値不正"))
+        Assert.Contains(log, Function(l) l.StartsWith(CSV_NAME & " /エラー/明細の項目数が不足です"))
+        Assert.Contains(log, Function(l) l.StartsWith(CSV_NAME & " /エラー/割合値不正"))
         menu.Close()
     End Sub
 
