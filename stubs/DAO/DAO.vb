@@ -3,6 +3,7 @@
 ' Only the members the program calls are here. The Jet SQL in the program's strings is translated
 ' before SQLite runs it (Translate below).
 Imports System.Globalization
+Imports System.Linq
 Imports System.Text.RegularExpressions
 Imports Mono.Data.Sqlite
 
@@ -127,7 +128,7 @@ Namespace DAO
                 Dim first As Integer = If(table Is Nothing, 0, 1)
                 For i = first To reader.FieldCount - 1
                     rs.Names.Add(reader.GetName(i))
-                    rs.Kinds.Add(If(table Is Nothing, reader.GetDataTypeName(i), ColumnType(table, reader.GetName(i))))
+                    rs.Kinds.Add(reader.GetDataTypeName(i))
                 Next
                 While reader.Read()
                     Dim row(reader.FieldCount - 1 - first) As Object
@@ -180,20 +181,10 @@ Namespace DAO
             Return cmd
         End Function
 
-        ''' <summary>The declared type of a table's column (DATETIME, INTEGER, REAL, TEXT).</summary>
-        Friend Function ColumnType(ByVal table As String, ByVal column As String) As String
-            Using cmd = Command("PRAGMA table_info(" & table & ")", Nothing), reader = cmd.ExecuteReader()
-                While reader.Read()
-                    If String.Equals(CStr(reader("name")), column, StringComparison.OrdinalIgnoreCase) Then Return CStr(reader("type"))
-                End While
-            End Using
-            Return ""
-        End Function
-
         Friend Shared Function FromStore(ByVal reader As SqliteDataReader, ByVal i As Integer, ByVal kind As String) As Object
             ' Dates are read as their stored text: the provider's own date parsing knows only ISO dates.
             If reader.IsDBNull(i) Then Return DBNull.Value
-            If IsDate(kind) OrElse IsDate(reader.GetDataTypeName(i)) Then Return FromStore(reader.GetString(i), "DATETIME")
+            If IsDate(kind) Then Return FromStore(reader.GetString(i), kind)
             Return FromStore(reader.GetValue(i), kind)
         End Function
 
@@ -371,28 +362,25 @@ Namespace DAO
         Public Sub Update(Optional ByVal type As Integer = UpdateTypeEnum.dbUpdateRegular, Optional ByVal force As Boolean = False)
             If _buffer Is Nothing Then Throw New InvalidOperationException("AddNew または Edit のない Update です。")
             If _table Is Nothing Then Throw New InvalidOperationException("このレコードセットは更新できません。")
-            Dim values(Names.Count - 1) As Object
-            For i = 0 To Names.Count - 1
-                values(i) = Database.ToStore(_buffer(i), Kinds(i))
-            Next
             Dim params As New Parameters
+            Dim places(Names.Count - 1) As String
+            Dim stored(Names.Count - 1) As Object
+            For i = 0 To Names.Count - 1
+                Dim value = Database.ToStore(_buffer(i), Kinds(i))
+                params.Add("prm" & i)
+                params("prm" & i).Value = value
+                places(i) = "[prm" & i & "]"
+                stored(i) = Database.FromStore(value, Kinds(i))
+            Next
             Dim sql As String
             If _adding Then
-                sql = "INSERT INTO " & _table & " (" & String.Join(", ", Names) & ") VALUES (" & String.Join(", ", Names.ConvertAll(Function(n) "[prm" & Names.IndexOf(n) & "]")) & ")"
+                sql = "INSERT INTO " & _table & " (" & String.Join(", ", Names) & ") VALUES (" & String.Join(", ", places) & ")"
             Else
-                sql = "UPDATE " & _table & " SET " & String.Join(", ", Names.ConvertAll(Function(n) n & " = [prm" & Names.IndexOf(n) & "]")) & " WHERE rowid = " & RowIds(_pos)
+                sql = "UPDATE " & _table & " SET " & String.Join(", ", Names.Select(Function(n, i) n & " = " & places(i))) & " WHERE rowid = " & RowIds(_pos)
             End If
-            For i = 0 To Names.Count - 1
-                params.Add("prm" & i)
-                params("prm" & i).Value = values(i)
-            Next
             Using cmd = _db.Command(sql, params)
                 cmd.ExecuteNonQuery()
             End Using
-            Dim stored(Names.Count - 1) As Object
-            For i = 0 To Names.Count - 1
-                stored(i) = Database.FromStore(values(i), Kinds(i))
-            Next
             If _adding Then
                 Dim wasEof = EOF
                 Rows.Add(stored)
