@@ -41,10 +41,6 @@ Friend Module Helpers
                        "VALUES ('6', '" & recipient & "', '" & diagnosis & "', 1, 1000, 3000, '" & request & "', 1, '46001', 2, 3, 2)")
     End Sub
 
-    Friend Function PrivateField(ByVal target As Object, ByVal name As String) As Object
-        Return target.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(target)
-    End Function
-
     ''' <summary>
     ''' Runs a job while a timer answers its modal dialogs: a message box gets the next of answers
     ''' (then "OK") and its text is recorded; any other modal form is handed to onForm, then closed.
