@@ -429,8 +429,8 @@ EventExit:
 		Txt_Month.Text = ""
 		' &H80000005 is the OLE system color for window background, which undoes the red (&HFF)
 		' error marking.
-		Txt_Year.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
-		Txt_Month.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+		Txt_Year.BackColor = lofncOleColor(&H80000005)
+		Txt_Month.BackColor = lofncOleColor(&H80000005)
 
 		Call lofncSearchData()
 

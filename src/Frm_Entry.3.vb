@@ -96,7 +96,7 @@ Partial Friend Class Frm_Entry
         wkFlg = False
         ' This is an OLE system-colour value. As an Integer it is negative, so CStr gives
         ' "-2147483643" and the later CInt turns it back into the same number for
-        ' ColorTranslator.FromOle.
+        ' lofncOleColor.
         wkColor = CStr(&H80000005)
         ' On failure this returns False, with loOnInitial still True and Cmd_Link left as it was.
         If Not lofncKeyLock(wkFlg, wkColor) Then
@@ -179,20 +179,20 @@ ErrorHandler:
         '***** 指定された項目の背景色を変更 *****
 
         '被保険者
-        Txt_Name.BackColor = System.Drawing.ColorTranslator.FromOle(CInt(wkColor))                               '被保険者名背景色取り扱い
-        Cbo_BD.BackColor = System.Drawing.ColorTranslator.FromOle(CInt(wkColor))                  '生年月日背景色取り扱い
-        Txt_BD_Y.BackColor = System.Drawing.ColorTranslator.FromOle(CInt(wkColor))
-        Txt_BD_M.BackColor = System.Drawing.ColorTranslator.FromOle(CInt(wkColor))
-        Txt_BD_D.BackColor = System.Drawing.ColorTranslator.FromOle(CInt(wkColor))
-        Cbo_Insurance.BackColor = System.Drawing.ColorTranslator.FromOle(CInt(wkColor))                       '保険資格背景色取り扱い
-        Txt_InsuranceNo.BackColor = System.Drawing.ColorTranslator.FromOle(CInt(wkColor))                         '保険番号背景色取り扱い
-        Cbo_Hospitalization.BackColor = System.Drawing.ColorTranslator.FromOle(CInt(wkColor))                   '入院背景色取り扱い
-        Txt_Rate.BackColor = System.Drawing.ColorTranslator.FromOle(CInt(wkColor))                              '給付率背景色取り扱い
-        Txt_Total.BackColor = System.Drawing.ColorTranslator.FromOle(CInt(wkColor))                             '計背景色取り扱い
-        Txt_Payment.BackColor = System.Drawing.ColorTranslator.FromOle(CInt(wkColor))                          '請求金額
-        Txt_Treatment.BackColor = System.Drawing.ColorTranslator.FromOle(CInt(wkColor))
-        Txt_PublicPay1.BackColor = System.Drawing.ColorTranslator.FromOle(CInt(wkColor))
-        Txt_PublicPay2.BackColor = System.Drawing.ColorTranslator.FromOle(CInt(wkColor))
+        Txt_Name.BackColor = lofncOleColor(CInt(wkColor))                               '被保険者名背景色取り扱い
+        Cbo_BD.BackColor = lofncOleColor(CInt(wkColor))                  '生年月日背景色取り扱い
+        Txt_BD_Y.BackColor = lofncOleColor(CInt(wkColor))
+        Txt_BD_M.BackColor = lofncOleColor(CInt(wkColor))
+        Txt_BD_D.BackColor = lofncOleColor(CInt(wkColor))
+        Cbo_Insurance.BackColor = lofncOleColor(CInt(wkColor))                       '保険資格背景色取り扱い
+        Txt_InsuranceNo.BackColor = lofncOleColor(CInt(wkColor))                         '保険番号背景色取り扱い
+        Cbo_Hospitalization.BackColor = lofncOleColor(CInt(wkColor))                   '入院背景色取り扱い
+        Txt_Rate.BackColor = lofncOleColor(CInt(wkColor))                              '給付率背景色取り扱い
+        Txt_Total.BackColor = lofncOleColor(CInt(wkColor))                             '計背景色取り扱い
+        Txt_Payment.BackColor = lofncOleColor(CInt(wkColor))                          '請求金額
+        Txt_Treatment.BackColor = lofncOleColor(CInt(wkColor))
+        Txt_PublicPay1.BackColor = lofncOleColor(CInt(wkColor))
+        Txt_PublicPay2.BackColor = lofncOleColor(CInt(wkColor))
 
         lofncEnableChange = True
         Exit Function

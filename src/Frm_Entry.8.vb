@@ -35,6 +35,7 @@ Partial Friend Class Frm_Entry
         wkstr = Txt_City.Text
 
         '前回のデータをクリア
+        Lst_City.SelectedIndex = -1
         While Lst_City.Items.Count
             Lst_City.Items.RemoveAt(0)
         End While
@@ -70,7 +71,7 @@ Partial Friend Class Frm_Entry
         Const wkTrue As Boolean = True
         Const wkFalse As Boolean = False
         ' These are OLE system colour values, button face and window background, for
-        ' ColorTranslator.FromOle.
+        ' lofncOleColor.
         Const wkButtonFace As Integer = &H8000000F
         Const wkWindowBackground As Integer = &H80000005
 
@@ -122,6 +123,7 @@ Partial Friend Class Frm_Entry
         wkstr = Txt_Treatment.Text
 
         '前回のデータをクリア
+        Lst_Treatment.SelectedIndex = -1
         While Lst_Treatment.Items.Count
             Lst_Treatment.Items.RemoveAt(0)
         End While
@@ -223,16 +225,16 @@ EventExitSub:
         Txt_Diagonosis_Y.ReadOnly = wkFlg
         Txt_Diagonosis_M.ReadOnly = wkFlg
 
-        Txt_City.BackColor = System.Drawing.ColorTranslator.FromOle(CInt(wkColor))
-        Txt_Recipient.BackColor = System.Drawing.ColorTranslator.FromOle(CInt(wkColor))
-        Cbo_Diagonosis.BackColor = System.Drawing.ColorTranslator.FromOle(CInt(wkColor))
-        Txt_Diagonosis_Y.BackColor = System.Drawing.ColorTranslator.FromOle(CInt(wkColor))
-        Txt_Diagonosis_M.BackColor = System.Drawing.ColorTranslator.FromOle(CInt(wkColor))
+        Txt_City.BackColor = lofncOleColor(CInt(wkColor))
+        Txt_Recipient.BackColor = lofncOleColor(CInt(wkColor))
+        Cbo_Diagonosis.BackColor = lofncOleColor(CInt(wkColor))
+        Txt_Diagonosis_Y.BackColor = lofncOleColor(CInt(wkColor))
+        Txt_Diagonosis_M.BackColor = lofncOleColor(CInt(wkColor))
 
-        Txt_City.BackColor = System.Drawing.ColorTranslator.FromOle(CInt(wkColor))
-        Txt_Recipient.BackColor = System.Drawing.ColorTranslator.FromOle(CInt(wkColor))
-        Txt_Diagonosis_Y.BackColor = System.Drawing.ColorTranslator.FromOle(CInt(wkColor))
-        Txt_Diagonosis_M.BackColor = System.Drawing.ColorTranslator.FromOle(CInt(wkColor))
+        Txt_City.BackColor = lofncOleColor(CInt(wkColor))
+        Txt_Recipient.BackColor = lofncOleColor(CInt(wkColor))
+        Txt_Diagonosis_Y.BackColor = lofncOleColor(CInt(wkColor))
+        Txt_Diagonosis_M.BackColor = lofncOleColor(CInt(wkColor))
 
         ' The flag is recorded last, so after an error it keeps its previous value.
         loKeyLock = wkFlg

@@ -65,22 +65,22 @@ Friend Class Frm_Est
                 Txt_No_Pref.Enabled = True
                 ' &H80000005 and &H8000000F are the OLE system colours for window background and
                 ' button face. They mark a box as editable or disabled.
-                Txt_No_Pref.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+                Txt_No_Pref.BackColor = lofncOleColor(&H80000005)
 
                 Txt_No_Mark.ReadOnly = False
                 Txt_No_Mark.Enabled = True
-                Txt_No_Mark.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+                Txt_No_Mark.BackColor = lofncOleColor(&H80000005)
 
                 Txt_No.ReadOnly = False
                 Txt_No.Enabled = True
-                Txt_No.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+                Txt_No.BackColor = lofncOleColor(&H80000005)
 
                 ' Cleared before disabling so a branch number left from type 2 does not stay in
                 ' the comparison string for loSvKikanNo.
                 Txt_No_Eda.Text = ""
                 Txt_No_Eda.ReadOnly = True
                 Txt_No_Eda.Enabled = False
-                Txt_No_Eda.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                Txt_No_Eda.BackColor = lofncOleColor(&H8000000F)
 
                 Txt_No_Pref.Text = "46"
 
@@ -88,20 +88,20 @@ Friend Class Frm_Est
                 Txt_No_Pref.Text = ""
                 Txt_No_Pref.ReadOnly = True
                 Txt_No_Pref.Enabled = False
-                Txt_No_Pref.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                Txt_No_Pref.BackColor = lofncOleColor(&H8000000F)
 
                 Txt_No_Mark.Text = ""
                 Txt_No_Mark.ReadOnly = True
                 Txt_No_Mark.Enabled = False
-                Txt_No_Mark.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                Txt_No_Mark.BackColor = lofncOleColor(&H8000000F)
 
                 Txt_No.ReadOnly = False
                 Txt_No.Enabled = True
-                Txt_No.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+                Txt_No.BackColor = lofncOleColor(&H80000005)
 
                 Txt_No_Eda.ReadOnly = False
                 Txt_No_Eda.Enabled = True
-                Txt_No_Eda.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+                Txt_No_Eda.BackColor = lofncOleColor(&H80000005)
         End Select
 
         Exit Sub
@@ -606,7 +606,9 @@ LblIgnore:
 
         If Txt_Treatment.Text <> "" Then
             If loClick = False Then
-                Lbl_TreatmentName.Text = Mid(VB6.GetItemString(Lst_Treatment, Txt_Treatment.Text - 1), InStr(VB6.GetItemString(Lst_Treatment, Txt_Treatment.Text - 1), ":") + 1)
+                If Lst_Treatment.Items.Count > 0 Then
+                    Lbl_TreatmentName.Text = Mid(VB6.GetItemString(Lst_Treatment, 0), InStr(VB6.GetItemString(Lst_Treatment, 0), ":") + 1)
+                End If
             Else
                 loClick = False
             End If
@@ -635,6 +637,7 @@ LblIgnore:
 
         strCode = Txt_Treatment.Text
 
+        Lst_Treatment.SelectedIndex = -1
         Do While True
             If Lst_Treatment.Items.Count = 0 Then
                 Exit Do
@@ -1019,7 +1022,7 @@ LblError:
         Txt_Treatment.Text = ""
         Lbl_TreatmentName.Text = ""
 
-        Txt_Name.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+        Txt_Name.BackColor = lofncOleColor(&H80000005)
         Cmd_Reg.Enabled = True
 
         strSql = ""
@@ -1088,20 +1091,20 @@ LblError:
                 Txt_No_Pref.ReadOnly = False
                 Txt_No_Pref.Enabled = True
 
-                Txt_No_Pref.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+                Txt_No_Pref.BackColor = lofncOleColor(&H80000005)
 
                 Txt_No_Mark.ReadOnly = False
                 Txt_No_Mark.Enabled = True
-                Txt_No_Mark.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+                Txt_No_Mark.BackColor = lofncOleColor(&H80000005)
 
                 Txt_No.ReadOnly = False
                 Txt_No.Enabled = True
-                Txt_No.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+                Txt_No.BackColor = lofncOleColor(&H80000005)
 
                 Txt_No_Eda.Text = ""
                 Txt_No_Eda.ReadOnly = True
                 Txt_No_Eda.Enabled = False
-                Txt_No_Eda.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                Txt_No_Eda.BackColor = lofncOleColor(&H8000000F)
 
                 Txt_No_Pref.Text = "46"
 

@@ -403,8 +403,23 @@ lofncCheckDigit_ERR:
     End Function
 
     Public Sub losubEntRepaint(ByRef obForm As System.Windows.Forms.Form, ByRef ctlTarget As System.Windows.Forms.Control)
-        ctlTarget.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005) 'SystemColorConstants.vbWindowBackgroundを返す
+        ctlTarget.BackColor = lofncOleColor(&H80000005) 'SystemColorConstants.vbWindowBackgroundを返す
     End Sub
+    ''' <summary>
+    ''' Turns an OLE colour into a Color. The OLE system colours window background and button face
+    ''' give SystemColors.Window and SystemColors.Control, which Mono's ColorTranslator.FromOle
+    ''' does not map.
+    ''' </summary>
+    Public Function lofncOleColor(ByVal lngColor As Integer) As System.Drawing.Color
+        Select Case lngColor
+            Case &H80000005
+                lofncOleColor = System.Drawing.SystemColors.Window
+            Case &H8000000F
+                lofncOleColor = System.Drawing.SystemColors.Control
+            Case Else
+                lofncOleColor = System.Drawing.ColorTranslator.FromOle(lngColor)
+        End Select
+    End Function
     ''' <summary>
     ''' With bDspflg True, shows the accumulated szMsgAry and returns the button pressed. Otherwise
     ''' appends the message for szErrCd to szMsgAry, which shadows the module variable of that name,

@@ -70,4 +70,30 @@ Public Class EntryTests
         Assert.Equal(#4/1/2018#, Scalar("SELECT birthday FROM T_基本"))
         menu.Close()
     End Sub
+
+    <Fact>
+    Public Sub CodesPickedFromTheListsStayInTheBoxesThatShowWhite()
+        FreshDatabase()
+        Settings("2019/06/01")
+        Dim menu As New Frm_Menu
+        WithDialogs(Sub() menu.Show())
+        Dim seen As New List(Of Object)
+        Dim messages = WithDialogs(
+            Sub() menu.Cmd_Entry.PerformClick(), {"Yes"},
+            Sub(f)
+                Dim entry = DirectCast(f, Frm_Entry)
+                entry.Lst_City.SelectedIndex = 3
+                Application.DoEvents()
+                seen.Add(entry.Txt_City.Text & " " & entry.Lbl_CityName.Text)
+                Key(entry, "000000019")
+                seen.Add(entry.Txt_Name.BackColor)
+                entry.Lst_Treatment.SelectedIndex = 3
+                Application.DoEvents()
+                seen.Add(entry.Txt_Treatment.Text & " " & entry.Lbl_TreatmentName.Text)
+                Register(entry, "1,000", "3,000")
+            End Sub)
+        Assert.Equal({"52 姶良市", Drawing.SystemColors.Window, "4 整形外科"}, seen)
+        Assert.Equal(4, CInt(Scalar("SELECT treatment FROM T_データ")))
+        menu.Close()
+    End Sub
 End Class

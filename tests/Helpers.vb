@@ -62,7 +62,11 @@ Friend Module Helpers
                     handling.Add(top)
                     ' Run outside the Tick, so that the timer answers the dialogs onForm opens.
                     top.BeginInvoke(Sub()
-                                        If onForm IsNot Nothing Then onForm(top)
+                                        Try
+                                            If onForm IsNot Nothing Then onForm(top)
+                                        Catch ex As Exception
+                                            messages.Add(ex.Message)
+                                        End Try
                                         top.Close()
                                     End Sub)
                     Return
