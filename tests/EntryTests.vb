@@ -78,7 +78,7 @@ Public Class EntryTests
         Dim menu As New Frm_Menu
         WithDialogs(Sub() menu.Show())
         Dim seen As New List(Of Object)
-        Dim messages = WithDialogs(
+        WithDialogs(
             Sub() menu.Cmd_Entry.PerformClick(), {"Yes"},
             Sub(f)
                 Dim entry = DirectCast(f, Frm_Entry)
