@@ -1354,8 +1354,8 @@ ErrorHandler:
                 End If
 
                 '点数と負担額の突合
-                Dim wkTentotal As Short
-                Dim wkHutanLimitMax As Short
+                Dim wkTentotal As Integer
+                Dim wkHutanLimitMax As Integer
 
                 'レコード区分が４（請求金支払レコード）の時
                 If CDbl(loString(0)) = 4 Then

@@ -58,6 +58,7 @@ Public Class JobTests
     <Fact>
     Public Sub CsvOutputWritesAFileTheFdCheckAccepts()
         Dim menu = MenuWithClaims()
+        gbSess.Execute("UPDATE T_データ SET total = 12345, payment = 37035 WHERE recipient = '100000001'")
         IO.Directory.CreateDirectory(floppy)
         Dim form As New Frm_Csv
         WithDialogs(Sub() form.Show())
@@ -75,7 +76,7 @@ Public Class JobTests
 
         Dim log() As String = Nothing
         messages = FdCheck(menu, Nothing, log)
-        Assert.Equal("ＦＤデータにエラーはありませんでした。", messages.Last())
+        Assert.Equal("ＦＤデータにエラーはありませんでした。", messages(1))
         Assert.Empty(log)
         menu.Close()
     End Sub
