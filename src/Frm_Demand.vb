@@ -643,6 +643,7 @@ SelectListError:
 
                 wkQdf = gbSess.CreateQueryDef("", wkSQL)
                 wkQdf.Parameters("prmName").Value = wkDate
+                wkRec.Close()
                 wkRec = wkQdf.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenSnapshot)
 
                 With wkRec
@@ -651,6 +652,7 @@ SelectListError:
                         Call lofncSelectComboList(Cbo_Demand, wkCode)
                     End If
                 End With
+                wkQdf.Close()
 
                 ' These assignments fire TextChanged, which loFormLoad suppresses during Load.
                 Txt_Year.Text = Mid(wkStr, 3, 2)

@@ -297,9 +297,8 @@ ErrorHandler:
                     view.ARDocument = wkRepo.Document
                     view.ShowDialog()
                 End Using
-
-                .Close()
 			End If
+			.Close()
 		End With
 		wkRecord = Nothing
 	End Sub
@@ -465,6 +464,7 @@ ErrorHandler:
 					.Fields("name").Value = "伊佐市"
 					.Update()
 					'Verアップ
+					If Not (Setrecord Is Nothing) Then Setrecord.Close()
 					Setrecord = gbSess.OpenRecordset("SELECT * FROM T_設定", DAO.RecordsetTypeEnum.dbOpenDynaset)
 					With Setrecord
 						.Edit()
@@ -487,6 +487,7 @@ ErrorHandler:
 				.Fields("name").Value = "姶良市"
 				.Update()
 				'Verアップ
+				If Not (Setrecord Is Nothing) Then Setrecord.Close()
 				Setrecord = gbSess.OpenRecordset("SELECT * FROM T_設定", DAO.RecordsetTypeEnum.dbOpenDynaset)
 				With Setrecord
 					.Edit()
@@ -497,6 +498,7 @@ ErrorHandler:
 		End With
 			
 		'Verアップ
+		If Not (Setrecord Is Nothing) Then Setrecord.Close()
 		Setrecord = gbSess.OpenRecordset("SELECT * FROM T_設定", DAO.RecordsetTypeEnum.dbOpenDynaset)
 		With Setrecord
 			.Edit()
@@ -819,6 +821,7 @@ ErrorHandler:
 		Exit Sub
 ErrorHandler: 
 		MsgBox("予期せぬエラーです。" & vbCrLf & "エラーコード：" & Str(Err.Number) & vbCrLf & Err.Description, MsgBoxStyle.Exclamation, "エラー")
+		FileClose(5)
 	End Sub
 
     '--------------------------------------------------------------------------------
@@ -1000,7 +1003,7 @@ ErrorHandler:
                     ElseIf CDbl(loString(0)) = 3 Then 
                         '施術機関番号
                         '２００４／９／２２ コメント修正
-                        If IsNumeric(Strings.Left(loString(3), 7)) = False And IsNumeric(Strings.Right(loString(3), 1)) = False Then
+                        If IsNumeric(Strings.Left(loString(3), 7)) = False Or IsNumeric(Strings.Right(loString(3), 1)) = False Then
                             loRErrFlg = True
                             Call losubErrlog(2, "施術機関番号が数値ではない", False) '2005/04/19 リストファイル出力改善
                             Exit Sub
@@ -1064,7 +1067,7 @@ ErrorHandler:
                 ElseIf CDbl(loString(0)) = 4 Then 
                     '施術機関番号
                     '２００４／９／２２ コメント修正
-                    If IsNumeric(Strings.Left(loString(2), 7)) = False And IsNumeric(Strings.Right(loString(2), 1)) = False Then
+                    If IsNumeric(Strings.Left(loString(2), 7)) = False Or IsNumeric(Strings.Right(loString(2), 1)) = False Then
                         loRErrFlg = True
                         Call losubErrlog(2, "施術機関番号が数値ではない", False) '2005/04/19 リストファイル出力改善
                         Exit Sub
@@ -1201,6 +1204,7 @@ ErrorHandler:
                                 If .EOF = False Then
                                     wkString = CStr(.Fields("name").Value)
                                 End If
+                                .Close()
                             End With
                             wkSinYM2 = wkString & Mid(loString(9), 2, 2) & "年" & Compatibility.VB6.Format(Mid(loString(9), 4, 2), "00") & "月"
                         End If
@@ -1381,7 +1385,7 @@ ErrorHandler:
 
                 '実診療年月
 
-                If loString(17) = "" OrElse Compatibility.VB6.Format(loString(17), "00000") = "00000" OrElse CBool(loString(17)) Then
+                If loString(17) = "" OrElse Compatibility.VB6.Format(loString(17), "00000") = "00000" OrElse IsDBNull(loString(17)) Then
                     loString(17) = loString(4)
                 End If
 
@@ -1402,6 +1406,7 @@ ErrorHandler:
                     If .EOF = False Then
                         wkString = CStr(.Fields("name").Value)
                     End If
+                    .Close()
                 End With
                 wkSinYM2 = wkString & Mid(loString(17), 2, 2) & "年" & Compatibility.VB6.Format(Mid(loString(17), 4, 2), "00") & "月"
 
@@ -1413,8 +1418,8 @@ ErrorHandler:
                     Exit Sub
                 End If
 
-                '診療年月が平成19年２月以前の時
-                If DateMethod.WarekiNumberStringToDateTime(loString(4)) < DateMethod.WarekiNumberStringToDateTime("41902") Then
+                '実診療年月が平成19年２月以前の時
+                If DateMethod.WarekiNumberStringToDateTime(loString(17)) <= DateMethod.WarekiNumberStringToDateTime("41902") Then
                     loRErrFlg = True
                     Call losubErrlog(2, "実診療年月が１９年２月以前", False) '2005/04/19 リストファイル出力改善
                     Exit Sub
@@ -1445,6 +1450,8 @@ ErrorHandler:
         Exit Sub
 ErrorHandler: 
 		MsgBox("予期せぬエラーです。" & vbCrLf & "エラーコード：" & Str(Err.Number) & vbCrLf & Err.Description, MsgBoxStyle.Exclamation, "エラー")
+		' The line is logged, so the check does not end with "no errors".
+		Call losubErrlog(1, Err.Description, True)
 	End Sub
 	
 	'--------------------------------------------------------------------------------
@@ -1511,15 +1518,15 @@ ErrorHandler:
 				
 			Else
 				
-				' Blank amounts become "0" so the Int(CDbl()) calls below do not fail. The changed
-				' values stay in loString.
-				If loString(15) = "" Then
+				' Blank or non-numeric amounts become "0" so the Int(CDbl()) calls below do not fail.
+				' The changed values stay in loString.
+				If IsNumeric(loString(15)) = False Then
 					loString(15) = "0"
 				Else
 					loString(15) = Int(CDbl(loString(15)))
 				End If
 				
-				If loString(16) = "" Then
+				If IsNumeric(loString(16)) = False Then
 					loString(16) = "0"
 				Else
 					loString(16) = Int(CDbl(loString(16)))
@@ -1589,6 +1596,7 @@ ErrorHandler:
         Exit Sub
 ErrorHandler: 
 		MsgBox("予期せぬエラーです。" & vbCrLf & "エラーコード：" & Str(Err.Number) & vbCrLf & Err.Description, MsgBoxStyle.Exclamation, "エラー")
+		FileClose(4)
 	End Sub
 	
 	Private Sub Label2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)

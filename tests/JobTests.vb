@@ -100,13 +100,17 @@ Public Class JobTests
         Dim menu = MenuWithClaims()
         Dim detail = "2,4611234560,2,50105,6,1,{0},鹿児島　太郎,4300401,1,46001,2,{1},,1000,3000,50105,,"
         Dim log() As String = Nothing
-        Dim messages = FdCheck(menu, {"1,50105,4611234560,1,3,テスト医院",
+        Dim messages = FdCheck(menu, {"1,50105,4611234560,1,5,テスト医院",
                                       String.Format(detail, "100000001", "3"),
                                       String.Format(detail, "100000002", "3").TrimEnd(","c),
+                                      String.Format(detail, "100000004", "3").Replace(",4300401,", ",4300431,").Replace(",3000,", ",abc,"),
+                                      String.Format(detail, "100000005", "3").Replace(",50105,,", ",50106,,"),
                                       String.Format(detail, "100000003", "4")}, log)
         Assert.Contains("ＦＤデータにエラーがあります。", messages(1))
         Assert.DoesNotContain(log, Function(l) l.Contains("100000001"))
         Assert.Contains(log, Function(l) l.StartsWith(CSV_NAME & " /エラー/明細の項目数が不足です"))
+        Assert.Contains(log, Function(l) l.Contains("/生年月日の年月不正") AndAlso l.Contains("100000004"))
+        Assert.Contains(log, Function(l) l.StartsWith(CSV_NAME & " /エラー/実診療年月が未来年月"))
         Assert.Contains(log, Function(l) l.StartsWith(CSV_NAME & " /エラー/割合値不正"))
         menu.Close()
     End Sub
@@ -115,6 +119,8 @@ Public Class JobTests
     Public Sub FdCheckTestsTheInstitutionNumbersCheckDigit()
         Dim menu = MenuWithClaims()
         Dim log() As String = Nothing
+        ' A header count that is no number stops the check; the next check still opens the file.
+        Assert.Contains("予期せぬエラー", FdCheck(menu, {"1,50105,4611234560,1,X,テスト医院"}, log)(1))
         FdCheck(menu, {"1,50105,4611234567,1,0,テスト医院"}, log)
         Assert.Contains(log, Function(l) l.Contains("★★★医療機関番号の番号不正"))
         FdCheck(menu, {"1,50105,4611234560,1,0,テスト医院"}, log)
