@@ -371,9 +371,7 @@ LocalErr:
         With DB_Rset2
             If .EOF Then
                 .AddNew()
-                ' A new row gets an empty code when no municipality name is shown for the entered
-                ' code.
-                .Fields("code").Value = IIf(Lbl_CityName.Text = "", "", Code)
+                .Fields("code").Value = Code
                 .Fields("recipient").Value = RecipientNumber
                 .Fields("diagnosis").Value = DiagnosisDate
                 .Fields("eda").Value = Eda
@@ -428,6 +426,8 @@ LocalErr:
 
 LocalErr:
         wkSess.Rollback()
+        If Not DB_Rset1 Is Nothing Then DB_Rset1.Close()
+        If Not DB_Rset2 Is Nothing Then DB_Rset2.Close()
         System.Windows.Forms.Cursor.Current = Cursors.Default
         MsgBox("予期せぬエラーです。" & vbCrLf & "エラーコード：" & Str(Err.Number) & vbCrLf & Err.Description, MsgBoxStyle.Exclamation, "エラー")
     End Sub

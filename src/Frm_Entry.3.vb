@@ -122,6 +122,7 @@ Partial Friend Class Frm_Entry
         Exit Function
 
 ErrorHandler:
+        If Not RS Is Nothing Then RS.Close()
         MsgBox("予期せぬエラーです。" & vbCrLf & "エラーコード：" & Str(Err.Number) & vbCrLf & Err.Description, MsgBoxStyle.Exclamation, "エラー")
         Exit Function
     End Function

@@ -330,7 +330,7 @@ lblExit:
                 Msg = Msg & "受給者番号が間違っています。" & vbCr
                 Msg = Msg & "継続してもよろしいですか？" & vbCr
 
-                stTmp = MsgBox(Msg, MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.Critical, "入力チェック")
+                stTmp = MsgBox(Msg, MsgBoxStyle.YesNo + MsgBoxStyle.Exclamation, "入力チェック")
                 ' Answering No returns focus here and skips the search below. Answering Yes
                 ' continues with the number as entered.
                 If stTmp = CStr(vbNo) Then

@@ -118,6 +118,9 @@ Partial Friend Class Frm_Entry
 
             Cmd_Del.Enabled = True
             Cmd_Link.Enabled = True
+        Else
+            rs1.Close()
+            rs1 = Nothing
         End If
         ' j is still 0 when no earlier claim matched, so the first branch number is 1.
         If IsDBNull(j) = True Or j = 0 Then
@@ -139,7 +142,7 @@ Partial Friend Class Frm_Entry
                 '----- 基本ファイルからデータを表示
                 Txt_Name.Text = IIf(IsDBNull(.Fields("name").Value), "", .Fields("name").Value)
 
-                If IsDBNull(.Fields("birthday").Value) = False Or .Fields("birthday").Value.ToString <> "" Then
+                If IsDBNull(.Fields("birthday").Value) = False And .Fields("birthday").Value.ToString <> "" Then
 
                     warekinumberstrings = JalviTor.Common.DateMethod.DateMethod.DateTimeToWarekiNumberString(Trim(.Fields("birthday").Value), JalviTor.Common.DateMethod.DateMethod.WarekiNumberStringType.GyyMMdd)
 
@@ -170,11 +173,11 @@ Partial Friend Class Frm_Entry
                     Txt_BD_D.Text = ""
                 End If
 
-                ary2 = Trim(.Fields("n_insurance").Value)
+                ary2 = Trim(.Fields("n_insurance").Value & "")
                 For i = 0 To Cbo_Insurance.Items.Count - 1
-                    ' When no item data matches, the insurer selection keeps whatever it already
-                    ' had.
-                    If VB6.GetItemData(Cbo_Insurance, i) = ary2 Then
+                    ' When no item data matches, or no insurer is stored, the insurer selection
+                    ' keeps whatever it already had.
+                    If ary2 <> "" AndAlso VB6.GetItemData(Cbo_Insurance, i) = ary2 Then
                         Cbo_Insurance.SelectedIndex = i
                         Exit For
                     End If
@@ -253,6 +256,7 @@ Partial Friend Class Frm_Entry
 
             End If
         End With
+        op_rs.Close()
 
         '合計点数，自己負担支払額
         Txt_Total.Text = ""
@@ -310,6 +314,7 @@ Partial Friend Class Frm_Entry
         Exit Function
 
 lofncSearchData_Err:
+        If Not rs1 Is Nothing Then rs1.Close()
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         ' The error path returns the False set at the start, so callers see a failed search.
         MsgBox("予期せぬエラーです。" & vbCrLf & "エラーコード：" & Str(Err.Number) & vbCrLf & Err.Description, MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, "エラー")

@@ -174,7 +174,7 @@ Partial Friend Class Frm_Entry
                 Txt_BD_M.BackColor = System.Drawing.ColorTranslator.FromOle(255)
                 Txt_BD_D.BackColor = System.Drawing.ColorTranslator.FromOle(255)
                 iErrFlg = 1
-            Else
+            ElseIf WarekiKanjiggyyMMddToDateTime(wAppMID) <= WarekiKanjiggyyMMddToDateTime(Txt_Request.Text & "01日") Then
                 ferr2Form = Me
                 ferr2Control = Txt_BD_Y
                 Call losubEntRepaint(ferr2Form, ferr2Control)
@@ -283,7 +283,7 @@ Partial Friend Class Frm_Entry
             Call losubCheckFirstErr(typ_FirstErr, Txt_PublicPay1, "ERR02", "公費1", "")
             Txt_PublicPay1.BackColor = System.Drawing.ColorTranslator.FromOle(255)
             iErrFlg = 1
-        Else
+        ElseIf Len(Txt_PublicPay1.Text) < 3 Then
             ferr2Form = Me
             ferr2Control = Txt_PublicPay1
             Call losubEntRepaint(ferr2Form, ferr2Control)
@@ -308,7 +308,7 @@ Partial Friend Class Frm_Entry
             Call losubCheckFirstErr(typ_FirstErr, Txt_PublicPay2, "ERR02", "公費2", "")
             Txt_PublicPay2.BackColor = System.Drawing.ColorTranslator.FromOle(255)
             iErrFlg = 1
-        Else
+        ElseIf Len(Txt_PublicPay2.Text) < 3 Then
             ferr2Form = Me
             ferr2Control = Txt_PublicPay2
             Call losubEntRepaint(ferr2Form, ferr2Control)
@@ -323,7 +323,7 @@ Partial Friend Class Frm_Entry
             Txt_PublicPay1.BackColor = System.Drawing.ColorTranslator.FromOle(255)
             Txt_PublicPay2.BackColor = System.Drawing.ColorTranslator.FromOle(255)
             iErrFlg = 1
-        Else
+        ElseIf Len(Txt_PublicPay2.Text) < 3 And (Txt_PublicPay2.Text = "" Or IsNumeric(Txt_PublicPay2.Text)) Then
             ferr2Form = Me
             ferr2Control = Txt_PublicPay2
             Call losubEntRepaint(ferr2Form, ferr2Control)
@@ -344,7 +344,7 @@ Partial Friend Class Frm_Entry
             ' The check digit is compared only when Txt_Insurance is "1". The last character is
             ' dropped and the rest is left-padded with zeros to 10 characters, e.g. "06123456"
             ' gives "0000612345", whose computed digit must equal "6".
-            wInsuranceNo = "00000000000" & Strings.Left(Trim(Txt_InsuranceNo.Text), Len(Txt_InsuranceNo.Text) - 1)
+            wInsuranceNo = "00000000000" & Strings.Left(Trim(Txt_InsuranceNo.Text), Len(Trim(Txt_InsuranceNo.Text)) - 1)
             wInsuranceNo = Strings.Right(wInsuranceNo, 10)
             If lofncCheckDigit(wInsuranceNo) <> Strings.Right(Trim(Txt_InsuranceNo.Text), 1) Then
                 szCancel = ""
@@ -382,6 +382,7 @@ Partial Friend Class Frm_Entry
                 '    エラー終了
                 If szCancel = vbNo Then
                     Call Txt_Total.Focus()
+                    rs.Close()
                     Exit Function '  Sub終了 
                 End If
             End If
@@ -400,12 +401,14 @@ Partial Friend Class Frm_Entry
                 '    エラー終了
                 If szCancel = vbNo Then
                     Call Txt_Total.Focus()
+                    rs.Close()
                     Exit Function '  Sub終了 
                 End If
             End If
         End If
 
         '  ５：同一処理回数が２つ以上の場合、受付番号の重複をチェックし、『登録する』が選ばれることにより
+        rs.Close()
         rs = gbSess.OpenRecordset("SELECT tencd FROM T_設定 ", DAO.RecordsetTypeEnum.dbOpenSnapshot)
         ' The duplicate search is skipped entirely when tencd is "4".
         If rs.Fields("tencd").Value.ToString <> "4" Then
@@ -470,6 +473,7 @@ Partial Friend Class Frm_Entry
 
 ' After the message the function returns False, so the caller does not save.
 lofncInputCheck_Err:
+        If Not rs Is Nothing Then rs.Close()
         MsgBox("予期せぬエラーです。" & vbCrLf & "エラーコード：" & Str(Err.Number) _
             & vbCrLf & Err.Description, MsgBoxStyle.Exclamation, "エラー")
 

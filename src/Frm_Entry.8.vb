@@ -85,9 +85,10 @@ Partial Friend Class Frm_Entry
             Else 'クリックされた場合、フラグをリセット
                 loClick = False
             End If
-            ' The fields are locked and the data is searched only when all four entry fields are
-            ' filled and loDay is False. Otherwise nothing is locked.
-            If Trim(Txt_Recipient.Text) = "" Or _
+            ' The fields are locked and the data is searched only when the code has a name, all four
+            ' entry fields are filled and loDay is False. Otherwise nothing is locked.
+            If Lbl_CityName.Text = "" Or _
+                Trim(Txt_Recipient.Text) = "" Or _
                 Trim(Cbo_Diagonosis.Text) = "" Or _
             Trim(Txt_Diagonosis_Y.Text) = "" Or _
             Trim(Txt_Diagonosis_M.Text) = "" Or _

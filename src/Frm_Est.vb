@@ -153,7 +153,6 @@ LblError:
             If MsgBox("機関番号が変更されたので、入力画面にてすでに入力されているデータは削除されます。" & vbCrLf & "よろしいですか？", MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.Exclamation Or MsgBoxStyle.DefaultButton2, "処理確認") = MsgBoxResult.Yes Then
                 '2019/01/26 メッセージ終り
                 gbSess.Execute("DELETE FROM T_データ")
-                loSvKikanNo = Txt_No_Pref.Text & Txt_No_Mark.Text & Txt_No.Text & Txt_No_Eda.Text
             Else
                 ' Declining rolls back the transaction started above and saves nothing.
                 wkSess.Rollback()
@@ -251,6 +250,8 @@ LblError:
         rsUser = Nothing
 
         wkSess.CommitTrans()
+        loSvKikanNo = Txt_No_Pref.Text & Txt_No_Mark.Text & Txt_No.Text & Txt_No_Eda.Text
+        On Error GoTo LblCommitted
 
         strMsg = ""
         strMsg = strMsg & "登録が完了しました。" & vbCr
@@ -264,8 +265,10 @@ LblError:
 
 LblError:
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
-        ' Any failure after BeginTrans rolls back both the T_データ delete and the T_設定 write.
+        ' Any failure between BeginTrans and the commit rolls back both the T_データ delete and the
+        ' T_設定 write. A failure after the commit is only reported.
         wkSess.Rollback()
+LblCommitted:
         Call MsgBox("予期せぬエラーです。" & vbCrLf & "エラーコード：" & Str(Err.Number) & vbCrLf & Err.Description, MsgBoxStyle.Exclamation, "エラー")
     End Sub
 

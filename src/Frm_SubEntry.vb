@@ -41,13 +41,14 @@ Friend Class Frm_SubEntry
         If rsData.EOF = False Then
             rsData.MoveFirst()
             ' Next branch number is the highest saved one plus one; with a maximum of 3 the main
-            ' form gets "4".
-            eda_max = rsData.Fields("枝番の最大").Value + 1
+            ' form gets "4", and with no branch yet (a Null maximum) "1".
+            eda_max = IIf(IsDBNull(rsData.Fields("枝番の最大").Value) = True, 0, rsData.Fields("枝番の最大").Value) + 1
             Frm_Entry.Txt_Eda.Text = CStr(eda_max)
 
         Else
             Exit Sub
         End If
+        rsData.Close()
 
         strCommand = ""
         strCommand = strCommand & "SELECT * " & vbCr
@@ -61,7 +62,7 @@ Friend Class Frm_SubEntry
         With rs1
             If .EOF = False Then
                 Frm_Entry.Txt_Name.Text = IIf(IsDBNull(.Fields("name").Value) = True, "", .Fields("name").Value)
-                If (IsDBNull(.Fields("birthday").Value) = False) Or .Fields("birthday").Value.ToString() <> "" Then
+                If (IsDBNull(.Fields("birthday").Value) = False) And .Fields("birthday").Value.ToString() <> "" Then
                     Name_out = DateMethod.DateTimeToWarekiNumberString(CDate(Trim(.Fields("birthday").Value)), DateMethod.WarekiNumberStringType.GyyMMdd)
 
                     ' The first character of the GyyMMdd string is the era digit. It maps to
@@ -89,12 +90,12 @@ Friend Class Frm_SubEntry
                     Frm_Entry.Txt_BD_D.Text = ""
                 End If
 
-                Name_out = Trim(.Fields("n_insurance").Value)
+                Name_out = Trim(.Fields("n_insurance").Value & "")
 
-                ' Selects the first item whose ItemData equals the stored code. With no match, the
-                ' current selection is left as it was.
+                ' Selects the first item whose ItemData equals the stored code. With no match, or
+                ' no stored code, the current selection is left as it was.
                 For cnt = 0 To Frm_Entry.Cbo_Insurance.Items.Count - 1
-                    If (VB6.GetItemData(Frm_Entry.Cbo_Insurance, cnt) = Name_out) Then
+                    If Name_out <> "" AndAlso (VB6.GetItemData(Frm_Entry.Cbo_Insurance, cnt) = Name_out) Then
                         Frm_Entry.Cbo_Insurance.SelectedIndex = cnt
                         Exit For
                     End If
@@ -108,6 +109,7 @@ Friend Class Frm_SubEntry
                 End If
             End If
         End With
+        rs1.Close()
 
         Frm_Entry.Txt_Total.Text = ""
         Frm_Entry.Txt_Payment.Text = ""
@@ -220,6 +222,7 @@ Friend Class Frm_SubEntry
                 ' ten rows stay on screen.
                 If 10 <= cnt And rsData.EOF = False Then
                     MsgBox("枝番が１０を超えています。")
+                    rsData.Close()
                     Exit Sub
                 End If
                 ' Exactly ten rows fill every slot, so Add is hidden.
@@ -228,6 +231,7 @@ Friend Class Frm_SubEntry
                 End If
             Loop
         End If
+        rsData.Close()
 
     End Sub
 
@@ -280,7 +284,7 @@ Friend Class Frm_SubEntry
                 ' Name and birthday come from T_基本 for the city code and recipient on the main
                 ' form.
                 Frm_Entry.Txt_Name.Text = IIf(IsDBNull(.Fields("name").Value) = True, "", .Fields("name").Value)
-                If (IsDBNull(.Fields("birthday").Value) = False) Or (.Fields("birthday").Value.ToString <> "") Then
+                If (IsDBNull(.Fields("birthday").Value) = False) And (.Fields("birthday").Value.ToString <> "") Then
                     Name_out = DateMethod.DateTimeToWarekiNumberString(CDate(Trim(.Fields("birthday").Value)), DateMethod.WarekiNumberStringType.GyyMMdd)
 
                     Select Case Name_out.Substring(0, 1)
@@ -305,6 +309,7 @@ Friend Class Frm_SubEntry
                 End If
             End If
         End With
+        rs2.Close()
 
         strCommand = ""
         strCommand = strCommand & "SELECT * " & vbCr
@@ -319,48 +324,51 @@ Friend Class Frm_SubEntry
         rs = gbSess.OpenRecordset(strCommand, DAO.RecordsetTypeEnum.dbOpenSnapshot)
         If rs.EOF = False Then
             ' The saved total and payment for the branch are shown. If no row matches, both fields
-            ' are cleared.
+            ' are cleared and the other fields keep what they show.
             Frm_Entry.Txt_Total.Text = VB6.Format(rs.Fields("total").Value, "#,###,###,###")
             Frm_Entry.Txt_Payment.Text = VB6.Format(rs.Fields("payment").Value, "#,###,###,###")
         Else
             Frm_Entry.Txt_Total.Text = ""
             Frm_Entry.Txt_Payment.Text = ""
         End If
-        With rs
-            Name_out = Trim(.Fields("insurance").Value)
-            For cnt = 0 To Frm_Entry.Cbo_Insurance.Items.Count - 1
-                If (VB6.GetItemData(Frm_Entry.Cbo_Insurance, cnt) = Name_out) Then
-                    Frm_Entry.Cbo_Insurance.SelectedIndex = cnt
-                    Exit For
+        ' With no row for the branch there is nothing more to show.
+        If rs.EOF = False Then
+            With rs
+                Name_out = Trim(.Fields("insurance").Value)
+                For cnt = 0 To Frm_Entry.Cbo_Insurance.Items.Count - 1
+                    If (VB6.GetItemData(Frm_Entry.Cbo_Insurance, cnt) = Name_out) Then
+                        Frm_Entry.Cbo_Insurance.SelectedIndex = cnt
+                        Exit For
+                    End If
+                Next
+                Frm_Entry.Txt_InsuranceNo.Text = IIf(IsDBNull(.Fields("insurance_no").Value) = True, "", .Fields("insurance_no").Value)
+                Name_out = Trim(.Fields("hospitalization").Value)
+                For cnt = 0 To Frm_Entry.Cbo_Hospitalization.Items.Count - 1
+                    If (VB6.GetItemData(Frm_Entry.Cbo_Hospitalization, cnt) = Name_out) Then
+                        Frm_Entry.Cbo_Hospitalization.SelectedIndex = cnt
+                        Exit For
+                    End If
+                Next
+                Frm_Entry.Txt_Rate.Text = IIf(IsDBNull(.Fields("ratio").Value) = True, "", .Fields("ratio").Value)
+                If Frm_Entry.Txt_Rate.Text <> "" Then
+                    Frm_Entry.Lbl_RateName.Text = Mid(VB6.GetItemString(Frm_Entry.Lst_Rate, 0), InStr(VB6.GetItemString(Frm_Entry.Lst_Rate, 0), ":") + 1)
                 End If
-            Next
-            Frm_Entry.Txt_InsuranceNo.Text = IIf(IsDBNull(.Fields("insurance_no").Value) = True, "", .Fields("insurance_no").Value)
-            Name_out = Trim(.Fields("hospitalization").Value)
-            For cnt = 0 To Frm_Entry.Cbo_Hospitalization.Items.Count - 1
-                If (VB6.GetItemData(Frm_Entry.Cbo_Hospitalization, cnt) = Name_out) Then
-                    Frm_Entry.Cbo_Hospitalization.SelectedIndex = cnt
-                    Exit For
+                ' The rate code is cleared when no rate name was found for it.
+                If Frm_Entry.Lbl_RateName.Text = "" Then
+                    Frm_Entry.Txt_Rate.Text = ""
                 End If
-            Next
-            Frm_Entry.Txt_Rate.Text = IIf(IsDBNull(.Fields("ratio").Value) = True, "", .Fields("ratio").Value)
-            If Frm_Entry.Txt_Rate.Text <> "" Then
-                Frm_Entry.Lbl_RateName.Text = Mid(VB6.GetItemString(Frm_Entry.Lst_Rate, 0), InStr(VB6.GetItemString(Frm_Entry.Lst_Rate, 0), ":") + 1)
-            End If
-            ' The rate code is cleared when no rate name was found for it.
-            If Frm_Entry.Lbl_RateName.Text = "" Then
-                Frm_Entry.Txt_Rate.Text = ""
-            End If
-            Frm_Entry.Txt_Treatment.Text = IIf(IsDBNull(.Fields("treatment").Value) = True, "", .Fields("treatment").Value)
-            Frm_Entry.Lst_Treatment.Visible = False
-            If Frm_Entry.Txt_Treatment.Text <> "" Then
-                If flg_ren = False Then
-                    Frm_Entry.Lbl_TreatmentName.Text = Mid(VB6.GetItemString(Frm_Entry.Lst_Treatment, 0), InStr(VB6.GetItemString(Frm_Entry.Lst_Treatment, 0), ":") + 1)
+                Frm_Entry.Txt_Treatment.Text = IIf(IsDBNull(.Fields("treatment").Value) = True, "", .Fields("treatment").Value)
+                Frm_Entry.Lst_Treatment.Visible = False
+                If Frm_Entry.Txt_Treatment.Text <> "" Then
+                    If flg_ren = False Then
+                        Frm_Entry.Lbl_TreatmentName.Text = Mid(VB6.GetItemString(Frm_Entry.Lst_Treatment, 0), InStr(VB6.GetItemString(Frm_Entry.Lst_Treatment, 0), ":") + 1)
+                    End If
                 End If
-            End If
-            If Frm_Entry.Lbl_TreatmentName.Text = "" Then
-                Frm_Entry.Txt_Treatment.Text = ""
-            End If
-        End With
+                If Frm_Entry.Lbl_TreatmentName.Text = "" Then
+                    Frm_Entry.Txt_Treatment.Text = ""
+                End If
+            End With
+        End If
         rs.Close()
         rs = Nothing
 

@@ -2,8 +2,8 @@
 Public Class EntryTests
 
     ''' <summary>Fills the claim's key (city 6, 令和01年05月) so that the screen searches and unlocks.</summary>
-    Private Sub Key(ByVal entry As Frm_Entry, ByVal recipient As String)
-        entry.Txt_City.Text = "6"
+    Private Sub Key(ByVal entry As Frm_Entry, ByVal recipient As String, Optional ByVal city As String = "6")
+        entry.Txt_City.Text = city
         entry.Txt_Recipient.Text = recipient
         entry.Cbo_Diagonosis.SelectedIndex = 4
         entry.Txt_Diagonosis_Y.Text = "01"
@@ -94,6 +94,65 @@ Public Class EntryTests
             End Sub)
         Assert.Equal({"52 姶良市", Drawing.SystemColors.Window, "4 整形外科"}, seen)
         Assert.Equal(4, CInt(Scalar("SELECT treatment FROM T_データ")))
+        menu.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ACityCodeWithNoNameIsClearedWhenLeftAndKeptWhenRegistered()
+        FreshDatabase()
+        Settings("2019/06/01")
+        Dim menu As New Frm_Menu
+        WithDialogs(Sub() menu.Show())
+        Dim seen As New List(Of String)
+        WithDialogs(
+            Sub() menu.Cmd_Entry.PerformClick(), {"Yes"},
+            Sub(f)
+                Dim entry = DirectCast(f, Frm_Entry)
+                Key(entry, "000000019", "")
+                entry.Txt_City.Focus()
+                entry.Txt_City.Text = "9"
+                entry.Cbo_Diagonosis.Focus()
+                seen.Add(entry.Txt_City.Text & " " & entry.Txt_City.ReadOnly)
+                Key(entry, "000000019", "9")
+                Register(entry, "1,000", "3,000")
+            End Sub)
+        Assert.Equal({" False"}, seen)
+        Assert.Equal("9", Scalar("SELECT code FROM T_データ"))
+        menu.Close()
+    End Sub
+
+    <Fact>
+    Public Sub AStoredChildWithNoInsurerIsFoundAndABranchWithNoClaimRowReopensEmpty()
+        FreshDatabase()
+        Settings("2019/06/01")
+        Claim("000000019", "2019/05/01", "2019/06/01")
+        Dim menu As New Frm_Menu
+        WithDialogs(Sub() menu.Show())
+        Dim seen As New List(Of String)
+        Dim added = False
+        Dim messages = WithDialogs(
+            Sub() menu.Cmd_Entry.PerformClick(), Nothing,
+            Sub(f)
+                If TypeOf f Is Frm_SubEntry Then
+                    Dim subEntry = DirectCast(f, Frm_SubEntry)
+                    If added Then
+                        gbSess.Execute("DELETE FROM T_データ")
+                        subEntry.Txt_edaban(0).GetType().GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(subEntry.Txt_edaban(0), {EventArgs.Empty})
+                    Else
+                        added = True
+                        subEntry.Cmd_tuika.PerformClick()
+                    End If
+                    Return
+                End If
+                Dim entry = DirectCast(f, Frm_Entry)
+                Key(entry, "000000019")
+                entry.Cmd_Link.PerformClick()
+                seen.Add(entry.Txt_Name.Text & " " & entry.Txt_Eda.Text)
+                entry.Cmd_Link.PerformClick()
+                seen.Add(entry.Txt_Eda.Text & " " & entry.Txt_Total.Text & " " & entry.Lbl_EditMode.Text)
+            End Sub)
+        Assert.Empty(messages)
+        Assert.Equal({"鹿児島　太郎 2", "1  修正"}, seen)
         menu.Close()
     End Sub
 End Class
