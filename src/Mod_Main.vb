@@ -302,6 +302,7 @@ lofnc_exit:
         Exit Function
 
 lofncSetCombo_ERR:
+        If Not rs Is Nothing Then rs.Close()
         MsgBox("予期せぬエラーです。" & vbCrLf & "エラーコード：" & Str(Err.Number) & vbCrLf & Err.Description, MsgBoxStyle.Exclamation, "エラー")
         Exit Function
     End Function
@@ -337,6 +338,7 @@ lofncSetCombo_EXIT:
         Exit Function
 
 lofncSetCombo_ERR:
+        If Not rs Is Nothing Then rs.Close()
         MsgBox("予期せぬエラーです。" & vbCrLf & "エラーコード：" & Str(Err.Number) & vbCrLf & Err.Description, MsgBoxStyle.Exclamation, "エラー")
         Exit Function
     End Function
