@@ -4,7 +4,6 @@ Option Explicit On
 Imports JalviTor.Common.TypeMethod.TypeMethod ' ADD 2018/05/28 #285
 Imports JalviTor.Common.DateMethod.DateMethod ' ADD 2018/05/28 #285
 
-#Region "Partial Class Frm_Entry(6 of 10)"
 Partial Class Frm_Entry
     Inherits System.Windows.Forms.Form
 
@@ -741,4 +740,3 @@ RESUME_KEYPRESS:
 #End Region
 
 End Class
-#End Region
