@@ -54,8 +54,8 @@ Friend Class Frm_Demand
             wkStr = ""
             wkStr = wkStr & "請求月が、平成19年3月以前のものは入力できません。　" & vbCr
             MsgBox(wkStr, MsgBoxStyle.Critical, "確認")
-            Txt_Year.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF)
-            Txt_Month.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF)
+            Txt_Year.BackColor = System.Drawing.ColorTranslator.FromOle(COM_RED)
+            Txt_Month.BackColor = System.Drawing.ColorTranslator.FromOle(COM_RED)
 
             Txt_Year.Focus()
             Exit Sub
@@ -427,7 +427,7 @@ EventExit:
 		Cbo_Demand.SelectedIndex = 0
 		Txt_Year.Text = ""
 		Txt_Month.Text = ""
-		' &H80000005 is the OLE system color for window background, which undoes the red (&HFF)
+		' &H80000005 is the OLE system color for window background, which undoes the red (COM_RED)
 		' error marking.
 		Txt_Year.BackColor = lofncOleColor(&H80000005)
 		Txt_Month.BackColor = lofncOleColor(&H80000005)
@@ -478,7 +478,7 @@ InitialError:
             '年の必須入力チェック(未入力の場合)
             Call lofncComMessageArray("ERR01", szMsgAry, False, "年", "")
             Call losubCheckFirstErr(typ_FirstErr, Txt_Year, "ERR01", "年", "")
-            Txt_Year.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF)
+            Txt_Year.BackColor = System.Drawing.ColorTranslator.FromOle(COM_RED)
             iErrFlg = 1
         Else
             Call losubEntRepaint(Me, Txt_Year)
@@ -488,7 +488,7 @@ InitialError:
             '月の必須入力チェック(未入力の場合)
             Call lofncComMessageArray("ERR01", szMsgAry, False, "月", "")
             Call losubCheckFirstErr(typ_FirstErr, Txt_Month, "ERR01", "月", "")
-            Txt_Month.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF)
+            Txt_Month.BackColor = System.Drawing.ColorTranslator.FromOle(COM_RED)
             iErrFlg = 1
 
             '年チェックを判定するためのフラグ
@@ -505,7 +505,7 @@ InitialError:
                 '月の範囲警告チェック(1〜12以外の場合)
                 Call lofncComMessageArray("ERR02", szMsgAry, False, "月", "")
                 Call losubCheckFirstErr(typ_FirstErr, Txt_Month, "ERR02", "月", "")
-                Txt_Month.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF)
+                Txt_Month.BackColor = System.Drawing.ColorTranslator.FromOle(COM_RED)
                 iErrFlg = 1
             Else
                 Call losubEntRepaint(Me, Txt_Month)
@@ -527,8 +527,8 @@ InitialError:
                 '日付の妥当性チェック(日付の範囲外)
                 Call lofncComMessageArray("ERR02", szMsgAry, False, "請求月", "")
                 Call losubCheckFirstErr(typ_FirstErr, Txt_Year, "ERR02", "請求月", "")
-                Txt_Year.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF)
-                Txt_Month.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF)
+                Txt_Year.BackColor = System.Drawing.ColorTranslator.FromOle(COM_RED)
+                Txt_Month.BackColor = System.Drawing.ColorTranslator.FromOle(COM_RED)
                 iErrFlg = 1
             Else
                 Call losubEntRepaint(Me, Txt_Year)

@@ -29,8 +29,6 @@ Partial Friend Class Frm_Entry
         Dim sSQL As String
         Dim sDiag As String                       '''診療年月（通算）
         Dim flgError As Boolean
-        Dim ferr2Form As Form
-        Dim ferr2Control As Control
 
         'エラーコントロールの初期化
         typ_FirstErr.obErrControl = Nothing
@@ -44,13 +42,10 @@ Partial Friend Class Frm_Entry
             Call lofncComMessageArray("ERR01", szMsgAry, False, "氏名", "")
             Call losubCheckFirstErr(typ_FirstErr, Txt_Name, "ERR01", "氏名", "")
             ' OLE colour 255 is pure red, since the low byte is the red component.
-            Txt_Name.BackColor = System.Drawing.ColorTranslator.FromOle(255)
+            Txt_Name.BackColor = System.Drawing.ColorTranslator.FromOle(COM_RED)
             iErrFlg = 1
         Else
-            ferr2Form = Me
-            ferr2Control = Txt_Name
-            Call losubEntRepaint(ferr2Form, ferr2Control)
-            Txt_Name = ferr2Control
+            Call losubEntRepaint(Me, Txt_Name)
         End If
 
 
@@ -59,42 +54,33 @@ Partial Friend Class Frm_Entry
         If IsDBNull(Txt_BD_Y.Text) OrElse Trim(Txt_BD_Y.Text) = "" Then
             Call lofncComMessageArray("ERR01", szMsgAry, False, "生年月日(年)", "")
             Call losubCheckFirstErr(typ_FirstErr, Txt_BD_Y, "ERR01", "生年月日(年)", "")
-            Txt_BD_Y.BackColor = System.Drawing.ColorTranslator.FromOle(255)
+            Txt_BD_Y.BackColor = System.Drawing.ColorTranslator.FromOle(COM_RED)
             iErrFlg = 1
             flgError = True
         Else
-            ferr2Form = Me
-            ferr2Control = Txt_BD_Y
-            Call losubEntRepaint(ferr2Form, ferr2Control)
-            Txt_BD_Y = ferr2Control
+            Call losubEntRepaint(Me, Txt_BD_Y)
         End If
 
         '  生年月日（月）のチェック
         If IsDBNull(Txt_BD_M.Text) OrElse Trim(Txt_BD_M.Text) = "" Then
             Call lofncComMessageArray("ERR01", szMsgAry, False, "生年月日(月)", "")
             Call losubCheckFirstErr(typ_FirstErr, Txt_BD_M, "ERR01", "生年月日(月)", "")
-            Txt_BD_M.BackColor = System.Drawing.ColorTranslator.FromOle(255)
+            Txt_BD_M.BackColor = System.Drawing.ColorTranslator.FromOle(COM_RED)
             iErrFlg = 1
             flgError = True
         Else
-            ferr2Form = Me
-            ferr2Control = Txt_BD_M
-            Call losubEntRepaint(ferr2Form, ferr2Control)
-            Txt_BD_M = ferr2Control
+            Call losubEntRepaint(Me, Txt_BD_M)
         End If
 
         '  生年月日（日）のチェック
         If IsDBNull(Txt_BD_D.Text) OrElse Trim(Txt_BD_D.Text) = "" Then
             Call lofncComMessageArray("ERR01", szMsgAry, False, "生年月日(日)", "")
             Call losubCheckFirstErr(typ_FirstErr, Txt_BD_D, "ERR01", "生年月日(日)", "")
-            Txt_BD_D.BackColor = System.Drawing.ColorTranslator.FromOle(255)
+            Txt_BD_D.BackColor = System.Drawing.ColorTranslator.FromOle(COM_RED)
             iErrFlg = 1
             flgError = True
         Else
-            ferr2Form = Me
-            ferr2Control = Txt_BD_D
-            Call losubEntRepaint(ferr2Form, ferr2Control)
-            Txt_BD_D = ferr2Control
+            Call losubEntRepaint(Me, Txt_BD_D)
         End If
 
         ' The date is built only when all three parts are present. flgError also keeps the later
@@ -108,24 +94,15 @@ Partial Friend Class Frm_Entry
             If WarekiKanjiggyyMMddToDateTime(wAppMID) = DateTime.MinValue Then
                 Call lofncComMessageArray("ERR02", szMsgAry, False, "生年月日", "")
                 Call losubCheckFirstErr(typ_FirstErr, Txt_BD_Y, "ERR02", "生年月日", "")
-                Txt_BD_Y.BackColor = System.Drawing.ColorTranslator.FromOle(255)
-                Txt_BD_M.BackColor = System.Drawing.ColorTranslator.FromOle(255)
-                Txt_BD_D.BackColor = System.Drawing.ColorTranslator.FromOle(255)
+                Txt_BD_Y.BackColor = System.Drawing.ColorTranslator.FromOle(COM_RED)
+                Txt_BD_M.BackColor = System.Drawing.ColorTranslator.FromOle(COM_RED)
+                Txt_BD_D.BackColor = System.Drawing.ColorTranslator.FromOle(COM_RED)
                 iErrFlg = 1
                 flgError = True
             Else
-                ferr2Form = Me
-                ferr2Control = Txt_BD_Y
-                Call losubEntRepaint(ferr2Form, ferr2Control)
-                Txt_BD_Y = ferr2Control
-                ferr2Form = Me
-                ferr2Control = Txt_BD_M
-                Call losubEntRepaint(ferr2Form, ferr2Control)
-                Txt_BD_M = ferr2Control
-                ferr2Form = Me
-                ferr2Control = Txt_BD_D
-                Call losubEntRepaint(ferr2Form, ferr2Control)
-                Txt_BD_D = ferr2Control
+                Call losubEntRepaint(Me, Txt_BD_Y)
+                Call losubEntRepaint(Me, Txt_BD_M)
+                Call losubEntRepaint(Me, Txt_BD_D)
             End If
         End If
 
@@ -138,23 +115,14 @@ Partial Friend Class Frm_Entry
             If WarekiKanjiggyyMMddToDateTime(wAppMID) > WarekiKanjiggyyMMddToDateTime(Txt_Request.Text & "01日") Then
                 Call lofncComMessageArray("ERR03", szMsgAry, False, "生年月日", "")
                 Call losubCheckFirstErr(typ_FirstErr, Txt_BD_Y, "ERR03", "生年月日", "")
-                Txt_BD_Y.BackColor = System.Drawing.ColorTranslator.FromOle(255)
-                Txt_BD_M.BackColor = System.Drawing.ColorTranslator.FromOle(255)
-                Txt_BD_D.BackColor = System.Drawing.ColorTranslator.FromOle(255)
+                Txt_BD_Y.BackColor = System.Drawing.ColorTranslator.FromOle(COM_RED)
+                Txt_BD_M.BackColor = System.Drawing.ColorTranslator.FromOle(COM_RED)
+                Txt_BD_D.BackColor = System.Drawing.ColorTranslator.FromOle(COM_RED)
                 iErrFlg = 1
             Else
-                ferr2Form = Me
-                ferr2Control = Txt_BD_Y
-                Call losubEntRepaint(ferr2Form, ferr2Control)
-                Txt_BD_Y = ferr2Control
-                ferr2Form = Me
-                ferr2Control = Txt_BD_M
-                Call losubEntRepaint(ferr2Form, ferr2Control)
-                Txt_BD_M = ferr2Control
-                ferr2Form = Me
-                ferr2Control = Txt_BD_D
-                Call losubEntRepaint(ferr2Form, ferr2Control)
-                Txt_BD_D = ferr2Control
+                Call losubEntRepaint(Me, Txt_BD_Y)
+                Call losubEntRepaint(Me, Txt_BD_M)
+                Call losubEntRepaint(Me, Txt_BD_D)
             End If
         End If
 
@@ -170,23 +138,14 @@ Partial Friend Class Frm_Entry
             If WarekiKanjiggyyMMddToDateTime(wDiagnosis & "01日").AddMonths(1) <= WarekiKanjiggyyMMddToDateTime(wAppMID) Then
                 Call lofncComMessageArray("ERR06", szMsgAry, False, "", "")
                 Call losubCheckFirstErr(typ_FirstErr, Txt_BD_Y, "ERR06", "", "")
-                Txt_BD_Y.BackColor = System.Drawing.ColorTranslator.FromOle(255)
-                Txt_BD_M.BackColor = System.Drawing.ColorTranslator.FromOle(255)
-                Txt_BD_D.BackColor = System.Drawing.ColorTranslator.FromOle(255)
+                Txt_BD_Y.BackColor = System.Drawing.ColorTranslator.FromOle(COM_RED)
+                Txt_BD_M.BackColor = System.Drawing.ColorTranslator.FromOle(COM_RED)
+                Txt_BD_D.BackColor = System.Drawing.ColorTranslator.FromOle(COM_RED)
                 iErrFlg = 1
             ElseIf WarekiKanjiggyyMMddToDateTime(wAppMID) <= WarekiKanjiggyyMMddToDateTime(Txt_Request.Text & "01日") Then
-                ferr2Form = Me
-                ferr2Control = Txt_BD_Y
-                Call losubEntRepaint(ferr2Form, ferr2Control)
-                Txt_BD_Y = ferr2Control
-                ferr2Form = Me
-                ferr2Control = Txt_BD_M
-                Call losubEntRepaint(ferr2Form, ferr2Control)
-                Txt_BD_M = ferr2Control
-                ferr2Form = Me
-                ferr2Control = Txt_BD_D
-                Call losubEntRepaint(ferr2Form, ferr2Control)
-                Txt_BD_D = ferr2Control
+                Call losubEntRepaint(Me, Txt_BD_Y)
+                Call losubEntRepaint(Me, Txt_BD_M)
+                Call losubEntRepaint(Me, Txt_BD_D)
             End If
 
         End If
@@ -195,39 +154,30 @@ Partial Friend Class Frm_Entry
         If IsDBNull(Cbo_Insurance.Text) OrElse Trim(Cbo_Insurance.Text) = "" Then
             Call lofncComMessageArray("ERR01", szMsgAry, False, "保険", "")
             Call losubCheckFirstErr(typ_FirstErr, Cbo_Insurance, "ERR01", "保険", "")
-            Cbo_Insurance.BackColor = System.Drawing.ColorTranslator.FromOle(255)
+            Cbo_Insurance.BackColor = System.Drawing.ColorTranslator.FromOle(COM_RED)
             iErrFlg = 1
         Else
-            ferr2Form = Me
-            ferr2Control = Cbo_Insurance
-            Call losubEntRepaint(ferr2Form, ferr2Control)
-            Cbo_Insurance = ferr2Control
+            Call losubEntRepaint(Me, Cbo_Insurance)
         End If
 
         '  保険者番号のチェック
         If IsDBNull(Txt_InsuranceNo.Text) OrElse Trim(Txt_InsuranceNo.Text) = "" Then
             Call lofncComMessageArray("ERR01", szMsgAry, False, "保険者番号", "")
             Call losubCheckFirstErr(typ_FirstErr, Txt_InsuranceNo, "ERR01", "保険者番号", "")
-            Txt_InsuranceNo.BackColor = System.Drawing.ColorTranslator.FromOle(255)
+            Txt_InsuranceNo.BackColor = System.Drawing.ColorTranslator.FromOle(COM_RED)
             iErrFlg = 1
         Else
-            ferr2Form = Me
-            ferr2Control = Txt_InsuranceNo
-            Call losubEntRepaint(ferr2Form, ferr2Control)
-            Txt_InsuranceNo = ferr2Control
+            Call losubEntRepaint(Me, Txt_InsuranceNo)
         End If
 
         '  割合のチェック
         If IsDBNull(Txt_Rate.Text) OrElse Trim(Txt_Rate.Text) = "" Then
             Call lofncComMessageArray("ERR01", szMsgAry, False, "割合", "")
             Call losubCheckFirstErr(typ_FirstErr, Txt_Rate, "ERR01", "割合", "")
-            Txt_Rate.BackColor = System.Drawing.ColorTranslator.FromOle(255)
+            Txt_Rate.BackColor = System.Drawing.ColorTranslator.FromOle(COM_RED)
             iErrFlg = 1
         Else
-            ferr2Form = Me
-            ferr2Control = Txt_Rate
-            Call losubEntRepaint(ferr2Form, ferr2Control)
-            Txt_Rate = ferr2Control
+            Call losubEntRepaint(Me, Txt_Rate)
         End If
 
         '  合計（必須,2147483647）のチェック
@@ -235,84 +185,66 @@ Partial Friend Class Frm_Entry
         If IsDBNull(Txt_Total.Text) OrElse Trim(Txt_Total.Text) = "" Then
             Call lofncComMessageArray("ERR01", szMsgAry, False, Lbl_Mark.Text, "")
             Call losubCheckFirstErr(typ_FirstErr, Txt_Total, "ERR01", Lbl_Mark.Text, "")
-            Txt_Total.BackColor = System.Drawing.ColorTranslator.FromOle(255)
+            Txt_Total.BackColor = System.Drawing.ColorTranslator.FromOle(COM_RED)
             iErrFlg = 1
 
         ElseIf CDbl(CDec(Txt_Total.Text)) > "2,147,483,647" Then
 
             Call lofncComMessageArray("ERR05", szMsgAry, False, Lbl_Mark.Text, "")
             Call losubCheckFirstErr(typ_FirstErr, Txt_Total, "ERR05", Lbl_Mark.Text, "")
-            Txt_Total.BackColor = System.Drawing.ColorTranslator.FromOle(255)
+            Txt_Total.BackColor = System.Drawing.ColorTranslator.FromOle(COM_RED)
             iErrFlg = 1
 
         Else
-            ferr2Form = Me
-            ferr2Control = Txt_Total
-            Call losubEntRepaint(ferr2Form, ferr2Control)
-            Txt_Total = ferr2Control
+            Call losubEntRepaint(Me, Txt_Total)
         End If
 
         '  自己負担支払額のチェック
         If IsDBNull(Txt_Payment.Text) OrElse Trim(Txt_Payment.Text) = "" Then
             Call lofncComMessageArray("ERR01", szMsgAry, False, "自己負担支払額", "")
             Call losubCheckFirstErr(typ_FirstErr, Txt_Payment, "ERR01", "自己負担支払額", "")
-            Txt_Payment.BackColor = System.Drawing.ColorTranslator.FromOle(255)
+            Txt_Payment.BackColor = System.Drawing.ColorTranslator.FromOle(COM_RED)
             iErrFlg = 1
         Else
-            ferr2Form = Me
-            ferr2Control = Txt_Payment
-            Call losubEntRepaint(ferr2Form, ferr2Control)
-            Txt_Payment = ferr2Control
+            Call losubEntRepaint(Me, Txt_Payment)
         End If
 
         '  公費１のチェック
         If Len(Txt_PublicPay1.Text) >= 3 Then '２→３
             Call lofncComMessageArray("ERR01", szMsgAry, False, "公費1", "")
             Call losubCheckFirstErr(typ_FirstErr, Txt_PublicPay1, "ERR01", "公費1", "")
-            Txt_PublicPay1.BackColor = System.Drawing.ColorTranslator.FromOle(255)
+            Txt_PublicPay1.BackColor = System.Drawing.ColorTranslator.FromOle(COM_RED)
             iErrFlg = 1
         Else
-            ferr2Form = Me
-            ferr2Control = Txt_PublicPay1
-            Call losubEntRepaint(ferr2Form, ferr2Control)
-            Txt_PublicPay1 = ferr2Control
+            Call losubEntRepaint(Me, Txt_PublicPay1)
         End If
 
         If Not IsDBNull(Txt_PublicPay1.Text) And Txt_PublicPay1.Text <> "" And Not IsNumeric(Txt_PublicPay1.Text) Then
             Call lofncComMessageArray("ERR02", szMsgAry, False, "公費1", "")
             Call losubCheckFirstErr(typ_FirstErr, Txt_PublicPay1, "ERR02", "公費1", "")
-            Txt_PublicPay1.BackColor = System.Drawing.ColorTranslator.FromOle(255)
+            Txt_PublicPay1.BackColor = System.Drawing.ColorTranslator.FromOle(COM_RED)
             iErrFlg = 1
         ElseIf Len(Txt_PublicPay1.Text) < 3 Then
-            ferr2Form = Me
-            ferr2Control = Txt_PublicPay1
-            Call losubEntRepaint(ferr2Form, ferr2Control)
-            Txt_PublicPay1 = ferr2Control
+            Call losubEntRepaint(Me, Txt_PublicPay1)
         End If
 
         '  公費２のチェック
         If Len(Txt_PublicPay2.Text) >= 3 Then '２→３
             Call lofncComMessageArray("ERR02", szMsgAry, False, "公費2", "")
             Call losubCheckFirstErr(typ_FirstErr, Txt_PublicPay2, "ERR02", "公費2", "")
-            Txt_PublicPay2.BackColor = System.Drawing.ColorTranslator.FromOle(255)
+            Txt_PublicPay2.BackColor = System.Drawing.ColorTranslator.FromOle(COM_RED)
             iErrFlg = 1
         Else
-            ferr2Form = Me
-            ferr2Control = Txt_PublicPay2
-            Call losubEntRepaint(ferr2Form, ferr2Control)
-            Txt_PublicPay2 = ferr2Control
+            Call losubEntRepaint(Me, Txt_PublicPay2)
         End If
 
         If Not IsDBNull(Txt_PublicPay2.Text) And Txt_PublicPay2.Text <> "" And Not IsNumeric(Txt_PublicPay2.Text) Then
             Call lofncComMessageArray("ERR02", szMsgAry, False, "公費2", "")
             Call losubCheckFirstErr(typ_FirstErr, Txt_PublicPay2, "ERR02", "公費2", "")
-            Txt_PublicPay2.BackColor = System.Drawing.ColorTranslator.FromOle(255)
+            Txt_PublicPay2.BackColor = System.Drawing.ColorTranslator.FromOle(COM_RED)
             iErrFlg = 1
         ElseIf Len(Txt_PublicPay2.Text) < 3 Then
-            ferr2Form = Me
-            ferr2Control = Txt_PublicPay2
-            Call losubEntRepaint(ferr2Form, ferr2Control)
-            Txt_PublicPay2 = ferr2Control
+            Call losubEntRepaint(Me, Txt_PublicPay2)
         End If
 
         '  公費１、２のチェック
@@ -320,14 +252,11 @@ Partial Friend Class Frm_Entry
 
             Call lofncComMessageArray("ERR02", szMsgAry, False, "公費2", "")
             Call losubCheckFirstErr(typ_FirstErr, Txt_PublicPay2, "ERR02", "公費2", "")
-            Txt_PublicPay1.BackColor = System.Drawing.ColorTranslator.FromOle(255)
-            Txt_PublicPay2.BackColor = System.Drawing.ColorTranslator.FromOle(255)
+            Txt_PublicPay1.BackColor = System.Drawing.ColorTranslator.FromOle(COM_RED)
+            Txt_PublicPay2.BackColor = System.Drawing.ColorTranslator.FromOle(COM_RED)
             iErrFlg = 1
         ElseIf Len(Txt_PublicPay2.Text) < 3 And (Txt_PublicPay2.Text = "" Or IsNumeric(Txt_PublicPay2.Text)) Then
-            ferr2Form = Me
-            ferr2Control = Txt_PublicPay2
-            Call losubEntRepaint(ferr2Form, ferr2Control)
-            Txt_PublicPay2 = ferr2Control
+            Call losubEntRepaint(Me, Txt_PublicPay2)
         End If
 
         ' Required-field errors are gathered first and shown in one message, with focus on the

@@ -848,7 +848,7 @@ LblIgnore:
             Call lofncComMessageArray("ERR01", szMsgAry, False, "機関種別", "")
             Call losubCheckFirstErr(typ_FirstErr, Cbo_Type, "ERR01", "機関種別", "")
 
-            Cbo_Type.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF)
+            Cbo_Type.BackColor = System.Drawing.ColorTranslator.FromOle(COM_RED)
             Cbo_Type.Focus()
             iErrFlg = 1
 
@@ -872,7 +872,7 @@ LblIgnore:
                     Call losubCheckFirstErr(typ_FirstErr, Txt_No_Pref, "ERR01", "県区分", "")
                     Txt_No_Pref.Focus()
 
-                    Txt_No_Pref.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF)
+                    Txt_No_Pref.BackColor = System.Drawing.ColorTranslator.FromOle(COM_RED)
                     iErrFlg = 1
                 Else
                     Call losubEntRepaint(Me, Txt_No_Pref)
@@ -883,7 +883,7 @@ LblIgnore:
                     Call losubCheckFirstErr(typ_FirstErr, Txt_No_Mark, "ERR01", "点数区分", "")
                     Txt_No_Mark.Focus()
 
-                    Txt_No_Mark.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF)
+                    Txt_No_Mark.BackColor = System.Drawing.ColorTranslator.FromOle(COM_RED)
                     iErrFlg = 1
                 Else
                     Call losubEntRepaint(Me, Txt_No_Mark)
@@ -894,7 +894,7 @@ LblIgnore:
                     Call losubCheckFirstErr(typ_FirstErr, Txt_No, "ERR01", "機関番号", "")
                     Txt_No.Focus()
 
-                    Txt_No.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF)
+                    Txt_No.BackColor = System.Drawing.ColorTranslator.FromOle(COM_RED)
                     iErrFlg = 1
                 Else
                     Call losubEntRepaint(Me, Txt_No)
@@ -906,7 +906,7 @@ LblIgnore:
                     Call losubCheckFirstErr(typ_FirstErr, Txt_No, "ERR01", "機関番号", "")
                     Txt_No.Focus()
 
-                    Txt_No.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF)
+                    Txt_No.BackColor = System.Drawing.ColorTranslator.FromOle(COM_RED)
                     iErrFlg = 1
                 Else
                     Call losubEntRepaint(Me, Txt_No)
@@ -917,7 +917,7 @@ LblIgnore:
                     Call losubCheckFirstErr(typ_FirstErr, Txt_No_Eda, "ERR01", "枝番号", "")
                     Txt_No_Eda.Focus()
 
-                    Txt_No_Eda.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF)
+                    Txt_No_Eda.BackColor = System.Drawing.ColorTranslator.FromOle(COM_RED)
                     iErrFlg = 1
                 Else
                     Call losubEntRepaint(Me, Txt_No_Eda)
@@ -930,7 +930,7 @@ LblIgnore:
             Call losubCheckFirstErr(typ_FirstErr, Txt_Name, "ERR01", "名称", "")
             Txt_Name.Focus()
 
-            Txt_Name.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF)
+            Txt_Name.BackColor = System.Drawing.ColorTranslator.FromOle(COM_RED)
             iErrFlg = 1
         Else
             Call losubEntRepaint(Me, Txt_Name)
@@ -940,7 +940,7 @@ LblIgnore:
             Call lofncComMessageArray("ERR01", szMsgAry, False, "保険種別", "")
             Call losubCheckFirstErr(typ_FirstErr, Cbo_Insurance, "ERR01", "保険種別", "")
 
-            Cbo_Insurance.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF)
+            Cbo_Insurance.BackColor = System.Drawing.ColorTranslator.FromOle(COM_RED)
             Cbo_Insurance.Focus()
             iErrFlg = 1
         Else
