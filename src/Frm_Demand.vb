@@ -290,7 +290,7 @@ EnterError:
 	'
 	Private Sub Txt_Month_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Txt_Month.Leave
 		' A single digit is padded before the numeric check, so "5" becomes "05".
-		Txt_Month.Text = CStr(VB6.Format(Txt_Month.Text, "00"))
+		Txt_Month.Text = VB6.Format(Txt_Month.Text, "00")
 		Call lofncCheckNumeric(Txt_Month, "請求月")
 	End Sub
 
@@ -674,7 +674,7 @@ ExecuteError:
     End Function
 
     Private Sub Txt_Year_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Txt_Year.Leave
-        Txt_Year.Text = CStr(VB6.Format(Txt_Year.Text, "00"))
+        Txt_Year.Text = VB6.Format(Txt_Year.Text, "00")
         Call lofncCheckNumeric(Txt_Year, "請求月")
     End Sub
 End Class

@@ -68,8 +68,6 @@ Partial Friend Class Frm_Entry
 
     Private Sub Txt_City_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Txt_City.Leave
         If loKeyLock = True Then Exit Sub
-        Const wkTrue As Boolean = True
-        Const wkFalse As Boolean = False
         ' These are OLE system colour values, button face and window background, for
         ' lofncOleColor.
         Const wkButtonFace As Integer = &H8000000F
@@ -95,16 +93,16 @@ Partial Friend Class Frm_Entry
             loDay = True Then
             Else
                 '登録ボタンの使用可を設定
-                If lofncKeyLock(wkTrue, wkButtonFace) = False Then Exit Sub
+                If lofncKeyLock(True, wkButtonFace) = False Then Exit Sub
 
                 '保留データが存在するかをみる
-                If lofncEnableChange(wkTrue, wkWindowBackground) = False Then Exit Sub
+                If lofncEnableChange(True, wkWindowBackground) = False Then Exit Sub
 
                 If lofncSearchData() = False Then Exit Sub 'データが取得出来なかった場合は処理をぬける
             End If
         Else
             '登録ボタンの使用可を設定
-            If lofncEnableChange(wkFalse, wkButtonFace) = False Then Exit Sub
+            If lofncEnableChange(False, wkButtonFace) = False Then Exit Sub
         End If
 
         ' A code that did not resolve to a name is cleared, so only listed codes stay in the box.
@@ -253,8 +251,8 @@ LocalErr:
 
     Private Sub SubGamen()
         ' The sub-entry dialog is modal and disposed on exit. This form is shown again afterwards.
-        Using Form1 As New Frm_SubEntry
-            Form1.ShowDialog()
+        Using frmSub As New Frm_SubEntry
+            frmSub.ShowDialog()
         End Using
         Me.Show()
     End Sub

@@ -114,10 +114,10 @@ Partial Class Frm_Entry
         If Trim(Txt_City.Text) = "" Or Trim(Txt_Recipient.Text) = "" Or Trim(Cbo_Diagonosis.Text) = "" Or Trim(Txt_Diagonosis_Y.Text) = "" Or Trim(Txt_Diagonosis_M.Text) = "" Then
 
         Else
-            If Not lofncKeyLock(True, CStr(&H8000000F)) Then
+            If Not lofncKeyLock(True, &H8000000F) Then
                 GoTo ErrExit
             End If
-            If Not lofncEnableChange(True, CStr(&H80000005)) Then
+            If Not lofncEnableChange(True, &H80000005) Then
                 GoTo ErrExit
             End If
             If lofncSearchData() = False Then
@@ -376,10 +376,10 @@ LEAVE_ERR:
         If Trim(Txt_City.Text) = "" Or Trim(Txt_Recipient.Text) = "" Or Trim(Cbo_Diagonosis.Text) = "" Or DiagnosisY = "" Or DiagnosisM = "" Then
 
         Else
-            If Not lofncKeyLock(True, CStr(&H8000000F)) Then
+            If Not lofncKeyLock(True, &H8000000F) Then
                 GoTo ErrExit
             End If
-            If Not lofncEnableChange(True, CStr(&H80000005)) Then
+            If Not lofncEnableChange(True, &H80000005) Then
                 GoTo ErrExit
             End If
             If lofncSearchData() = False Then

@@ -16,10 +16,10 @@ Partial Friend Class Frm_Entry
         Dim rs1 As DAO.Recordset
         Dim rs2 As DAO.Recordset
         Dim i As Short
-        Dim j As Short
-        Dim ary2 As String
+        Dim wkEda As Short
+        Dim wkItemData As String
         Dim warekinumberstrings As String
-        Dim wareki1 As String
+        Dim wkEra As String
 
         lofncSearchData = False
 
@@ -107,8 +107,8 @@ Partial Friend Class Frm_Entry
 
                 ' The next branch follows the highest existing one. For example, branches 1, 2 and
                 ' 3 give 4. An aggregate query always returns one row.
-                j = rs1.Fields("枝番の最大").Value + 1
-                Txt_Eda.Text = j
+                wkEda = rs1.Fields("枝番の最大").Value + 1
+                Txt_Eda.Text = wkEda
             End If
 
             rs1.Close()
@@ -122,12 +122,12 @@ Partial Friend Class Frm_Entry
             rs1.Close()
             rs1 = Nothing
         End If
-        ' j is still 0 when no earlier claim matched, so the first branch number is 1.
-        If IsDBNull(j) = True Or j = 0 Then
-            j = 1
+        ' wkEda is still 0 when no earlier claim matched, so the first branch number is 1.
+        If IsDBNull(wkEda) = True Or wkEda = 0 Then
+            wkEda = 1
         End If
         'データ表示
-        Txt_Eda.Text = j
+        Txt_Eda.Text = wkEda
 
         '---- 基本ファイルからデータ取得
         strSQL = ""
@@ -148,8 +148,8 @@ Partial Friend Class Frm_Entry
 
                     ' The first character is the era digit. Digits 5, 4, 3 and 2 map to list
                     ' indexes 0 to 3, and any other digit clears the selection.
-                    wareki1 = warekinumberstrings.Substring(0, 1)
-                    Select Case wareki1
+                    wkEra = warekinumberstrings.Substring(0, 1)
+                    Select Case wkEra
                         Case "5" '昭和から平成に元号が変わる場合、猶予のため昭和を格納する関係上入れた
                             Cbo_BD.SelectedIndex = 0
                         Case "4"
@@ -173,11 +173,11 @@ Partial Friend Class Frm_Entry
                     Txt_BD_D.Text = ""
                 End If
 
-                ary2 = Trim(.Fields("n_insurance").Value & "")
+                wkItemData = Trim(.Fields("n_insurance").Value & "")
                 For i = 0 To Cbo_Insurance.Items.Count - 1
                     ' When no item data matches, or no insurer is stored, the insurer selection
                     ' keeps whatever it already had.
-                    If ary2 <> "" AndAlso VB6.GetItemData(Cbo_Insurance, i) = ary2 Then
+                    If wkItemData <> "" AndAlso VB6.GetItemData(Cbo_Insurance, i) = wkItemData Then
                         Cbo_Insurance.SelectedIndex = i
                         Exit For
                     End If
@@ -236,10 +236,10 @@ Partial Friend Class Frm_Entry
                     If .EOF = False Then
                         ' Only the first settings row is read. A blank insurer picks the first
                         ' list item, and an unmatched one leaves the -1 set above.
-                        ary2 = Trim(IIf(IsDBNull(.Fields("insurance").Value), "", .Fields("insurance").Value))
-                        If ary2 <> "" Then
+                        wkItemData = Trim(IIf(IsDBNull(.Fields("insurance").Value), "", .Fields("insurance").Value))
+                        If wkItemData <> "" Then
                             For i = 0 To Cbo_Insurance.Items.Count - 1
-                                If VB6.GetItemData(Cbo_Insurance, i) = ary2 Then
+                                If VB6.GetItemData(Cbo_Insurance, i) = wkItemData Then
                                     Cbo_Insurance.SelectedIndex = i
                                     Exit For
                                 End If
@@ -269,11 +269,11 @@ Partial Friend Class Frm_Entry
 
                 ' The hospitalization default follows the same rule as the insurer: blank picks
                 ' item 0, and no match keeps the current selection.
-                ary2 = Trim(IIf(IsDBNull(.Fields("hospitalization").Value), "", .Fields("hospitalization").Value))
-                If ary2 <> "" Then
+                wkItemData = Trim(IIf(IsDBNull(.Fields("hospitalization").Value), "", .Fields("hospitalization").Value))
+                If wkItemData <> "" Then
                     For i = 0 To Cbo_Hospitalization.Items.Count - 1
 
-                        If VB6.GetItemData(Cbo_Hospitalization, i) = ary2 Then
+                        If VB6.GetItemData(Cbo_Hospitalization, i) = wkItemData Then
                             Cbo_Hospitalization.SelectedIndex = i
                             Exit For
                         End If
@@ -296,7 +296,7 @@ Partial Friend Class Frm_Entry
 
 
         '2000.04.03 Add  枝番が２以上且つワークデータがあるならば枝番号を押す
-        If j > 1 Then
+        If wkEda > 1 Then
             Cmd_Link.Focus()
         Else
             If Txt_Name.Text <> "" Then

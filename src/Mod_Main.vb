@@ -126,7 +126,6 @@ Module Mod_Main
     End Sub
 
     Public Sub Application_ThreadException(ByVal sender As Object, ByVal e As System.Threading.ThreadExceptionEventArgs)
-        Dim oEx As Exception = e.Exception
         showErrorMessage()
     End Sub
     Public Sub Application_UnhandledException(ByVal sender As Object, ByVal e As System.UnhandledExceptionEventArgs)
@@ -139,7 +138,7 @@ Module Mod_Main
         MsgBox("大変申し訳ございません。アプリケーションでエラーが発生しました。" & vbCrLf & _
                 "しばらくお待ちいただいてから、再度ご利用ください。" & vbCrLf & vbCrLf & _
                 "改善しない場合は、ヘルプデスクまでお知らせください。", _
-                CType(MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxSetForeground, MsgBoxStyle), _
+                MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxSetForeground, _
                 "アプリケーションエラー")
     End Sub
     '********************************************************************************
