@@ -225,7 +225,7 @@ KEYDOWN_ERR:
             KeyAscii = 0
 
         Else
-            If CStr(Chr(KeyAscii)) Like "[0-9]" = False Then
+            If Chr(KeyAscii) Like "[0-9]" = False Then
                 KeyAscii = 0
             End If
 
@@ -452,7 +452,7 @@ ENTER_ERR:
             KeyAscii = 0
 
         Else
-            If CStr(Chr(KeyAscii)) Like "[0-9]" = False Then
+            If Chr(KeyAscii) Like "[0-9]" = False Then
                 KeyAscii = 0
             End If
         End If
@@ -623,7 +623,7 @@ ENTER_ERR:
         ElseIf KeyAscii = 13 Then
             KeyAscii = 0
         Else
-            If CStr(Chr(KeyAscii)) Like "[0-9]" = False Then
+            If Chr(KeyAscii) Like "[0-9]" = False Then
                 KeyAscii = 0
             End If
 
@@ -721,7 +721,7 @@ ENTER_ERR:
         ElseIf KeyAscii = 13 Then
             KeyAscii = 0
         Else
-            If CStr(Chr(KeyAscii)) Like "[0-9]" = False Then
+            If Chr(KeyAscii) Like "[0-9]" = False Then
                 KeyAscii = 0
             End If
         End If

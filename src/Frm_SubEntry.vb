@@ -21,7 +21,7 @@ Friend Class Frm_SubEntry
         Dim rsData As DAO.Recordset
         Dim cnt As Integer
         Dim strCommand As String
-        Dim Name_out As Object
+        Dim wkValue As Object
         Dim eda_max As Object
         Dim rs1 As DAO.Recordset
         Dim flg_ren As Boolean
@@ -63,11 +63,11 @@ Friend Class Frm_SubEntry
             If .EOF = False Then
                 Frm_Entry.Txt_Name.Text = IIf(IsDBNull(.Fields("name").Value) = True, "", .Fields("name").Value)
                 If (IsDBNull(.Fields("birthday").Value) = False) And .Fields("birthday").Value.ToString() <> "" Then
-                    Name_out = DateMethod.DateTimeToWarekiNumberString(CDate(Trim(.Fields("birthday").Value)), DateMethod.WarekiNumberStringType.GyyMMdd)
+                    wkValue = DateMethod.DateTimeToWarekiNumberString(CDate(Trim(.Fields("birthday").Value)), DateMethod.WarekiNumberStringType.GyyMMdd)
 
                     ' The first character of the GyyMMdd string is the era digit. It maps to
                     ' Cbo_BD as 5→0, 4→1, 3→2 and 2→3; any other digit clears the selection.
-                    Select Case Name_out.Substring(0, 1)
+                    Select Case wkValue.Substring(0, 1)
                         Case "5"
                             Frm_Entry.Cbo_BD.SelectedIndex = 0
                         Case "4"
@@ -81,21 +81,21 @@ Friend Class Frm_SubEntry
                     End Select
                     ' The fixed offsets depend on the seven-character G-yy-MM-dd layout. For
                     ' "5020315" this gives year "02", month "03" and day "15".
-                    Frm_Entry.Txt_BD_Y.Text = Name_out.Substring(1, 2)
-                    Frm_Entry.Txt_BD_M.Text = Name_out.Substring(3, 2)
-                    Frm_Entry.Txt_BD_D.Text = Name_out.Substring(5, 2)
+                    Frm_Entry.Txt_BD_Y.Text = wkValue.Substring(1, 2)
+                    Frm_Entry.Txt_BD_M.Text = wkValue.Substring(3, 2)
+                    Frm_Entry.Txt_BD_D.Text = wkValue.Substring(5, 2)
                 Else
                     Frm_Entry.Txt_BD_Y.Text = ""
                     Frm_Entry.Txt_BD_M.Text = ""
                     Frm_Entry.Txt_BD_D.Text = ""
                 End If
 
-                Name_out = Trim(.Fields("n_insurance").Value & "")
+                wkValue = Trim(.Fields("n_insurance").Value & "")
 
                 ' Selects the first item whose ItemData equals the stored code. With no match, or
                 ' no stored code, the current selection is left as it was.
                 For cnt = 0 To Frm_Entry.Cbo_Insurance.Items.Count - 1
-                    If Name_out <> "" AndAlso (VB6.GetItemData(Frm_Entry.Cbo_Insurance, cnt) = Name_out) Then
+                    If wkValue <> "" AndAlso (VB6.GetItemData(Frm_Entry.Cbo_Insurance, cnt) = wkValue) Then
                         Frm_Entry.Cbo_Insurance.SelectedIndex = cnt
                         Exit For
                     End If
@@ -119,10 +119,10 @@ Friend Class Frm_SubEntry
         rs2 = gbSess.OpenRecordset("SELECT * FROM T_設定", DAO.RecordsetTypeEnum.dbOpenSnapshot)
         With rs2
             If .eof = False Then
-                Name_out = Trim(IIf(IsDBNull(.Fields("insurance").Value) = True, "", .Fields("insurance").Value))
-                If Name_out <> "" Then
+                wkValue = Trim(IIf(IsDBNull(.Fields("insurance").Value) = True, "", .Fields("insurance").Value))
+                If wkValue <> "" Then
                     For cnt = 0 To Frm_Entry.Cbo_Insurance.Items.Count - 1
-                        If (VB6.GetItemData(Frm_Entry.Cbo_Insurance, cnt) = Name_out) Then
+                        If (VB6.GetItemData(Frm_Entry.Cbo_Insurance, cnt) = wkValue) Then
                             Frm_Entry.Cbo_Insurance.SelectedIndex = cnt
                             Exit For
                         End If
@@ -131,10 +131,10 @@ Friend Class Frm_SubEntry
                     ' An empty default selects the first insurance entry.
                     Frm_Entry.Cbo_Insurance.SelectedIndex = 0
                 End If
-                Name_out = Trim(IIf(IsDBNull(.Fields("hospitalization").Value) = True, "", .Fields("hospitalization").Value))
-                If Name_out <> "" Then
+                wkValue = Trim(IIf(IsDBNull(.Fields("hospitalization").Value) = True, "", .Fields("hospitalization").Value))
+                If wkValue <> "" Then
                     For cnt = 0 To Frm_Entry.Cbo_Hospitalization.Items.Count - 1
-                        If (VB6.GetItemData(Frm_Entry.Cbo_Hospitalization, cnt) = Name_out) Then
+                        If (VB6.GetItemData(Frm_Entry.Cbo_Hospitalization, cnt) = wkValue) Then
                             Frm_Entry.Cbo_Hospitalization.SelectedIndex = cnt
                             Exit For
                         End If
@@ -253,7 +253,7 @@ Friend Class Frm_SubEntry
         Dim strDiagonosis As String
         Dim strRequest As String
         Dim strEda As String
-        Dim Name_out As Object
+        Dim wkValue As Object
         Dim cnt As Object
         Dim rs2 As Object
 
@@ -285,9 +285,9 @@ Friend Class Frm_SubEntry
                 ' form.
                 Frm_Entry.Txt_Name.Text = IIf(IsDBNull(.Fields("name").Value) = True, "", .Fields("name").Value)
                 If (IsDBNull(.Fields("birthday").Value) = False) And (.Fields("birthday").Value.ToString <> "") Then
-                    Name_out = DateMethod.DateTimeToWarekiNumberString(CDate(Trim(.Fields("birthday").Value)), DateMethod.WarekiNumberStringType.GyyMMdd)
+                    wkValue = DateMethod.DateTimeToWarekiNumberString(CDate(Trim(.Fields("birthday").Value)), DateMethod.WarekiNumberStringType.GyyMMdd)
 
-                    Select Case Name_out.Substring(0, 1)
+                    Select Case wkValue.Substring(0, 1)
                         Case "5"
                             Frm_Entry.Cbo_BD.SelectedIndex = 0
                         Case "4"
@@ -299,9 +299,9 @@ Friend Class Frm_SubEntry
                         Case Else
                             Frm_Entry.Cbo_BD.SelectedIndex = -1
                     End Select
-                    Frm_Entry.Txt_BD_Y.Text = Name_out.Substring(1, 2)
-                    Frm_Entry.Txt_BD_M.Text = Name_out.Substring(3, 2)
-                    Frm_Entry.Txt_BD_D.Text = Name_out.Substring(5, 2)
+                    Frm_Entry.Txt_BD_Y.Text = wkValue.Substring(1, 2)
+                    Frm_Entry.Txt_BD_M.Text = wkValue.Substring(3, 2)
+                    Frm_Entry.Txt_BD_D.Text = wkValue.Substring(5, 2)
                 Else
                     Frm_Entry.Txt_BD_Y.Text = ""
                     Frm_Entry.Txt_BD_M.Text = ""
@@ -334,17 +334,17 @@ Friend Class Frm_SubEntry
         ' With no row for the branch there is nothing more to show.
         If rs.EOF = False Then
             With rs
-                Name_out = Trim(.Fields("insurance").Value)
+                wkValue = Trim(.Fields("insurance").Value)
                 For cnt = 0 To Frm_Entry.Cbo_Insurance.Items.Count - 1
-                    If (VB6.GetItemData(Frm_Entry.Cbo_Insurance, cnt) = Name_out) Then
+                    If (VB6.GetItemData(Frm_Entry.Cbo_Insurance, cnt) = wkValue) Then
                         Frm_Entry.Cbo_Insurance.SelectedIndex = cnt
                         Exit For
                     End If
                 Next
                 Frm_Entry.Txt_InsuranceNo.Text = IIf(IsDBNull(.Fields("insurance_no").Value) = True, "", .Fields("insurance_no").Value)
-                Name_out = Trim(.Fields("hospitalization").Value)
+                wkValue = Trim(.Fields("hospitalization").Value)
                 For cnt = 0 To Frm_Entry.Cbo_Hospitalization.Items.Count - 1
-                    If (VB6.GetItemData(Frm_Entry.Cbo_Hospitalization, cnt) = Name_out) Then
+                    If (VB6.GetItemData(Frm_Entry.Cbo_Hospitalization, cnt) = wkValue) Then
                         Frm_Entry.Cbo_Hospitalization.SelectedIndex = cnt
                         Exit For
                     End If
