@@ -8,14 +8,14 @@ Partial Friend Class Frm_Entry
 
         On Error GoTo LocalErr
 
-        Dim Data As Short
+        Dim pos As Short
 
         If Trim(Cbo_BD.Text) = "" Then Exit Sub
 
         ' The text after the first colon is copied. With no colon, InStr returns 0 and the whole
         ' text is copied.
-        Data = InStr(Trim(Cbo_BD.Text), ":")
-        Txt_BD.Text = Mid(Trim(Cbo_BD.Text), Data + 1)
+        pos = InStr(Trim(Cbo_BD.Text), ":")
+        Txt_BD.Text = Mid(Trim(Cbo_BD.Text), pos + 1)
 
         Exit Sub
 
@@ -27,14 +27,14 @@ LocalErr:
 
         On Error GoTo LocalErr
 
-        Dim Data As Short
+        Dim pos As Short
 
         If Trim(Cbo_Hospitalization.Text) = "" Then Exit Sub
 
         ' The text before the first colon is copied, so every item must contain a colon. Without
         ' one, Left gets a negative length and LocalErr reports the error.
-        Data = InStr(Trim(Cbo_Hospitalization.Text), ":")
-        Txt_Hospitalization.Text = Microsoft.VisualBasic.Left(Trim(Cbo_Hospitalization.Text), Data - 1)
+        pos = InStr(Trim(Cbo_Hospitalization.Text), ":")
+        Txt_Hospitalization.Text = Microsoft.VisualBasic.Left(Trim(Cbo_Hospitalization.Text), pos - 1)
 
         Exit Sub
 
@@ -46,13 +46,13 @@ LocalErr:
 
         On Error GoTo LocalErr
 
-        Dim Data As Short
+        Dim pos As Short
 
         If Trim(Cbo_Insurance.Text) = "" Then Exit Sub
 
-        Data = InStr(Trim(Cbo_Insurance.Text), ":")
+        pos = InStr(Trim(Cbo_Insurance.Text), ":")
         ' Same rule as the inpatient list: the item must contain a colon.
-        Txt_Insurance.Text = Microsoft.VisualBasic.Left(Trim(Cbo_Insurance.Text), Data - 1)
+        Txt_Insurance.Text = Microsoft.VisualBasic.Left(Trim(Cbo_Insurance.Text), pos - 1)
 
         Exit Sub
 
@@ -69,15 +69,15 @@ LocalErr:
         Dim Year_ As String
         Dim Month_ As String
         Dim YMDate As String
-        Dim Data As Short
+        Dim pos As Short
         Dim AddMonth As Short
 
         ' While loKeyLock is set, a change of era here does nothing.
         If loKeyLock = True Then Exit Sub
 
         If Trim(Cbo_Diagonosis.Text) <> "" Then
-            Data = InStr(Trim(Cbo_Diagonosis.Text), ":")
-            Txt_Diagonosis.Text = Mid(Trim(Cbo_Diagonosis.Text), Data + 1)
+            pos = InStr(Trim(Cbo_Diagonosis.Text), ":")
+            Txt_Diagonosis.Text = Mid(Trim(Cbo_Diagonosis.Text), pos + 1)
         End If
 
         Year_ = Trim(Txt_Diagonosis_Y.Text)

@@ -22,7 +22,7 @@ Partial Friend Class Frm_Entry
         Dim wkColor As String
         Dim RS As DAO.Recordset
         Dim wkReq As String
-        Dim ret As Short
+        Dim pos As Short
 
         ' This flag is cleared only on the success path. An early exit or an error leaves it True.
         loOnInitial = True
@@ -41,8 +41,8 @@ Partial Friend Class Frm_Entry
         ' The text after the first colon goes to Txt_Diagonosis, so "01:abc" gives "abc". With no
         ' colon, InStr returns 0 and the whole text is copied.
         If Trim(Cbo_Diagonosis.Text) <> "" Then
-            ret = InStr(Trim(Cbo_Diagonosis.Text), ":")
-            Txt_Diagonosis.Text = Mid(Trim(Cbo_Diagonosis.Text), ret + 1)
+            pos = InStr(Trim(Cbo_Diagonosis.Text), ":")
+            Txt_Diagonosis.Text = Mid(Trim(Cbo_Diagonosis.Text), pos + 1)
         End If
         Txt_Diagonosis_Y.Text = ""
         Txt_Diagonosis_M.Text = ""
