@@ -164,22 +164,22 @@ LblError:
         sInsurance = 0
         sHospitalization = 0
 
-        Dim kind As Short
-        kind = InStr(Cbo_Type.Text, ":")
+        Dim pos As Short
+        pos = InStr(Cbo_Type.Text, ":")
         ' The code must have at least one character before ":". Otherwise the value stays 0. Under
         ' Option Strict Off the text is converted to Short; for example "2:..." gives 2.
-        If kind > 1 Then
-            sType = VB.Left(Cbo_Type.Text, kind - 1)
+        If pos > 1 Then
+            sType = VB.Left(Cbo_Type.Text, pos - 1)
         End If
 
-        kind = InStr(Cbo_Insurance.Text, ":")
-        If kind > 1 Then
-            sInsurance = VB.Left(Cbo_Insurance.Text, kind - 1)
+        pos = InStr(Cbo_Insurance.Text, ":")
+        If pos > 1 Then
+            sInsurance = VB.Left(Cbo_Insurance.Text, pos - 1)
         End If
 
-        kind = InStr(Cbo_Hospitalization.Text, ":")
-        If kind > 1 Then
-            sHospitalization = VB.Left(Cbo_Hospitalization.Text, kind - 1)
+        pos = InStr(Cbo_Hospitalization.Text, ":")
+        If pos > 1 Then
+            sHospitalization = VB.Left(Cbo_Hospitalization.Text, pos - 1)
         End If
 
         ' Only the boxes that belong to the chosen type are stored. The others go in as "", so
@@ -825,7 +825,7 @@ LblIgnore:
 
         On Error GoTo LblError
 
-        Dim sType As Short
+        Dim pos As Short
         Dim strMsgCode As String
 
         Dim lRet As Short
@@ -856,9 +856,9 @@ LblIgnore:
             Call losubEntRepaint(Me, Cbo_Type)
         End If
 
-        sType = InStr(Cbo_Type.Text, ":")
-        If sType > 0 Then
-            strMsgCode = VB.Left(Cbo_Type.Text, sType - 1)
+        pos = InStr(Cbo_Type.Text, ":")
+        If pos > 0 Then
+            strMsgCode = VB.Left(Cbo_Type.Text, pos - 1)
         Else
             strMsgCode = ""
         End If
