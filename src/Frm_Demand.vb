@@ -45,7 +45,7 @@ Friend Class Frm_Demand
 		'請求月
         Dim wkDate As Date
         Dim wkStr As String
-        Dim prt As Boolean
+        Dim wkExists As Boolean
 
         If lofncInputCheck(wkDemand, wkDate) = False Then Exit Sub
         ' Both sides are zero-padded "yyyy/mm" text, so comparing them as strings orders them as
@@ -94,7 +94,7 @@ Friend Class Frm_Demand
 
             With wkRec
                 If .Fields("cnt").Value <> 0 Then
-                    prt = True
+                    wkExists = True
                 End If
             End With
 
@@ -106,7 +106,7 @@ Friend Class Frm_Demand
 
             With wkRec
 
-                If prt = True Then
+                If wkExists = True Then
                     ' Edit acts on the current record of the newly opened dynaset, which is its
                     ' first row. Any further rows in T_設定 are left unchanged.
                     .Edit()
