@@ -209,16 +209,16 @@ lofncDisConnect_ERR:
 
         Dim wCtrlCont As Short
         Dim wkIdx As Short
-        Dim sjj As Short
+        Dim wkTabIndex As Short
         Dim szErrMsg1 As String
         Dim szErrMsg2 As String
 
         wCtrlCont = fname.Controls.Count
         For wkIdx = 0 To wCtrlCont - 1
-            sjj = fname.Controls(wkIdx).TabIndex
+            wkTabIndex = fname.Controls(wkIdx).TabIndex
             ' Slots are indexed by TabIndex, so cmember must be sized past the highest TabIndex.
             ' When two controls share a TabIndex, the later one keeps the slot.
-            cmember(sjj) = fname.Controls(wkIdx)
+            cmember(wkTabIndex) = fname.Controls(wkIdx)
         Next
 
         Exit Sub
