@@ -607,11 +607,18 @@ LblIgnore:
     ''' </summary>
     Private Sub Txt_Treatment_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Txt_Treatment.Leave
 
+        Dim sCnt As Short
+
         If Txt_Treatment.Text <> "" Then
             If loClick = False Then
-                If Lst_Treatment.Items.Count > 0 Then
-                    Lbl_TreatmentName.Text = Mid(VB6.GetItemString(Lst_Treatment, 0), InStr(VB6.GetItemString(Lst_Treatment, 0), ":") + 1)
-                End If
+                ' The first listed code that starts with the text: item 0 once TextChanged has
+                ' filtered the list, and the stored code's own item on load, when it has not.
+                For sCnt = 0 To Lst_Treatment.Items.Count - 1
+                    If VB6.GetItemString(Lst_Treatment, sCnt).StartsWith(Txt_Treatment.Text) Then
+                        Lbl_TreatmentName.Text = Mid(VB6.GetItemString(Lst_Treatment, sCnt), InStr(VB6.GetItemString(Lst_Treatment, sCnt), ":") + 1)
+                        Exit For
+                    End If
+                Next
             Else
                 loClick = False
             End If

@@ -39,9 +39,11 @@ Public Class SettingsTests
     <Fact>
     Public Sub TreatmentCodeTypedOrPickedFromTheListIsStored()
         FreshDatabase()
+        gbSess.Execute("UPDATE T_設定 SET treatment = 2")
         Dim seen As New List(Of Object)
         Dim messages = Register("1234560", {"Yes"},
             Sub(est)
+                seen.Add(est.Txt_Treatment.Text & " " & est.Lbl_TreatmentName.Text)
                 seen.Add(est.Txt_No.BackColor)
                 est.Txt_Treatment.Focus()
                 est.Txt_Treatment.Text = "3"
@@ -51,7 +53,7 @@ Public Class SettingsTests
                 est.Lst_Treatment.SelectedIndex = 1
                 Application.DoEvents()
             End Sub)
-        Assert.Equal({Drawing.SystemColors.Window, "3 外科"}, seen)
+        Assert.Equal({"2 小児科", Drawing.SystemColors.Window, "3 外科"}, seen)
         Assert.Contains("登録が完了しました", messages.Last())
         Assert.Equal(2, CInt(Scalar("SELECT treatment FROM T_設定")))
     End Sub
